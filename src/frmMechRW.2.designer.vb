@@ -1,0 +1,64 @@
+Partial Class frmMechRW
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ttpImage As System.Windows.Forms.ToolTip
+    Friend WithEvents cboCode As System.Windows.Forms.ComboBox
+    Friend WithEvents lblRegoLabel As System.Windows.Forms.Label
+    Friend WithEvents txtCustomer As System.Windows.Forms.TextBox
+    Friend WithEvents txtModel As System.Windows.Forms.TextBox
+    Friend WithEvents txtMake As System.Windows.Forms.TextBox
+    Friend WithEvents lblCustomer As System.Windows.Forms.Label
+    Friend WithEvents lblModelLabel As System.Windows.Forms.Label
+    Friend WithEvents lblMakeLabel As System.Windows.Forms.Label
+    Friend WithEvents cboRoadWCNo As System.Windows.Forms.ComboBox
+    Friend WithEvents lblRoadWCLabel As System.Windows.Forms.Label
+    Friend WithEvents pnlRoadWorthy As System.Windows.Forms.Panel
+    Friend WithEvents mnuMainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OptionsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tpgRoadWorthy As System.Windows.Forms.TabPage
+    Friend WithEvents pnlRWButtons As System.Windows.Forms.Panel
+    Friend WithEvents chkRWSelectAll As System.Windows.Forms.CheckBox
+    Friend WithEvents lblRWSelectedPicCount As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lblRWPicCount As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnRWToImagePool As System.Windows.Forms.Button
+    Friend WithEvents tpgImagePool As System.Windows.Forms.TabPage
+    Friend WithEvents pnlPoolButtons As System.Windows.Forms.Panel
+    Friend WithEvents chkPoolSelectedAll As System.Windows.Forms.CheckBox
+    Friend WithEvents lblPoolSelectedPicCount As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents lblPoolTotalPicCount As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents btnPoolToRoadWorthy As System.Windows.Forms.Button
+    Friend WithEvents tpgCamera As System.Windows.Forms.TabPage
+    Friend WithEvents pnlCameraButtons As System.Windows.Forms.Panel
+    Friend WithEvents chkCameraSelectAll As System.Windows.Forms.CheckBox
+    Friend WithEvents lblCameraSelectedPicCount As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents btnCameraToRoadWorthy As System.Windows.Forms.Button
+    Friend WithEvents lblCameraPicCount As System.Windows.Forms.Label
+    Friend WithEvents btnMoveCameraToPool As System.Windows.Forms.Button
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents tabMechRW As System.Windows.Forms.TabControl
+    Friend WithEvents fbdMechRW As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents pnlImagePool As System.Windows.Forms.Panel
+    Friend WithEvents pnlCameraSelect As System.Windows.Forms.Panel
+    Friend WithEvents btnCameraRefresh As System.Windows.Forms.Button
+    Friend WithEvents btnCamera As System.Windows.Forms.Button
+    Friend WithEvents txtCamera As System.Windows.Forms.TextBox
+    Friend WithEvents lblCameraLabel As System.Windows.Forms.Label
+    Friend WithEvents pnlCameraImages As System.Windows.Forms.Panel
+    Friend WithEvents btnAddRWC As System.Windows.Forms.Button
+    Friend WithEvents pnlRWImages As System.Windows.Forms.Panel
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPicturePopup As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents PrintToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EnlargeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblLoading As System.Windows.Forms.Label
+    Friend WithEvents AuthoriseToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+
+End Class
