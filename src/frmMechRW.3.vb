@@ -3,11 +3,6 @@ Imports System.IO
 Partial Friend Class frmMechRW
     Inherits System.Windows.Forms.Form
 
-    Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hWnd As Integer, _
-                                                                            ByVal wMsg As Integer, _
-                                                                            ByVal wParam As Integer, _
-                                                                            ByVal lParam As Integer) As Integer
-
     Private Sub frmMechRW_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
 
         ' DoEvents lets the wait cursor appear before the start-up checks and image loading run.

@@ -437,10 +437,10 @@ Partial Friend Class frmMechRW
         Do While boolAuthoriseGood = False
             strFailMessage = String.Empty
             Select Case objAuthorisation.AuthorityCheck
-                Case Authorisation.AuthorityCodes.AuthorisedOK
+                Case Authorisation.AuthorityCodes.AUTHORISED
                     boolAuthoriseGood = True
                     Exit Do
-                Case Authorisation.AuthorityCodes.AuthorisationLocationError
+                Case Authorisation.AuthorityCodes.NO_FILE
                     strFailMessage = "Location of Authorisation Numbers was in error. Either you need Authorisation before you can use this application, or possibly you have a network connection issue."
 
                     ' On OK the check is rerun recursively. A failing inner call exits the
@@ -450,15 +450,15 @@ Partial Friend Class frmMechRW
                         boolAuthoriseGood = True
                     End If
                     Exit Do
-                Case Authorisation.AuthorityCodes.LicenseExpired
+                Case Authorisation.AuthorityCodes.DATE_EXPIRED
                     strFailMessage = "This application's license period has expired"
-                Case Authorisation.AuthorityCodes.TerminalNotAuthorised
+                Case Authorisation.AuthorityCodes.INVALID_TERMINAL
                     strFailMessage = "This terminal is not authorised to use this application"
-                Case Authorisation.AuthorityCodes.LicensedForNoApps
+                Case Authorisation.AuthorityCodes.NOT_AUTHORISED
                     strFailMessage = "This terminal is not authorised to use this application"
-                Case Authorisation.AuthorityCodes.TrialExpired
+                Case Authorisation.AuthorityCodes.TRIAL_EXPIRED
                     strFailMessage = "Your trial period for this application has expired"
-                Case Authorisation.AuthorityCodes.TrialWarning
+                Case Authorisation.AuthorityCodes.TRIAL_WARNING
                     ' A trial warning still counts as authorised after the notice.
                     MessageBox.Show("Trial period for this application will end on " & objAuthorisation.GetTrialEndDate.ToLongDateString & ".", "Trial Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     boolAuthoriseGood = True

@@ -536,8 +536,6 @@ Partial Friend Class frmMechRW
 
     End Sub
 
-    Private Declare Sub CoTaskMemFree Lib "ole32.dll" (ByVal hMem As Integer)
-
     Private Structure BrowseInfo
         Public hWndOwner As Integer
         Public pIDLRoot As Integer
@@ -548,9 +546,6 @@ Partial Friend Class frmMechRW
         Public lParam As Integer
         Public iImage As Integer
     End Structure
-    Private Declare Function SHGetPathFromIDList Lib "shell32" (ByVal pidList As Integer, _
-          ByVal lpBuffer As String) As Integer
-    Private Declare Function SHBrowseForFolder Lib "shell32" (ByRef lpbi As BrowseInfo) As Integer
 
     Public Function BrowseForFolder(ByRef HWND As Integer) As String
         Dim pos As Short

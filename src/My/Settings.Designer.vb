@@ -222,7 +222,8 @@ Namespace My
         End Property
         
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
-         Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("0, 0, 740, 480")>  _
         Public Property rectDeskTopBounds() As Global.System.Drawing.Rectangle
             Get
                 Return CType(Me("rectDeskTopBounds"),Global.System.Drawing.Rectangle)

@@ -1,0 +1,55 @@
+' The tests share one settings store, one registry and one X display: they run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Answers the modal dialogs that a job opens, as a user would: a Forms Timer started before the
+''' call runs inside each dialog's message loop and hands the dialog on top to the next answer.
+''' </summary>
+Friend Module Dialogs
+
+    ''' <summary>
+    ''' Runs the job; each dialog that comes to the top gets the next answer. Returns the captions of the dialogs
+    ''' seen, in order. A dialog with no answer left is cancelled, so no test can hang.
+    ''' </summary>
+    Public Function Answering(ByVal job As Action, ByVal ParamArray answers() As Action(Of Form)) As List(Of String)
+        Dim lstSeen As New List(Of String)
+        Dim frmLast As Form = Nothing
+        Dim intNext As Integer = 0
+        Dim tmrAnswer As New Timer With {.Interval = 50}
+        AddHandler tmrAnswer.Tick,
+            Sub()
+                ' The dialog on top; it is answered once each time it comes to the top.
+                Dim frmTop As Form = Nothing
+                For Each frmOpen As Form In Application.OpenForms
+                    If frmOpen.Modal AndAlso frmOpen.Visible Then frmTop = frmOpen
+                Next
+                If frmTop Is Nothing OrElse frmTop Is frmLast Then Exit Sub
+                frmLast = frmTop
+                lstSeen.Add(frmTop.Text)
+                Dim answer As Action(Of Form) = Press(DialogResult.Cancel)
+                If intNext < answers.Length Then
+                    intNext += 1
+                    answer = answers(intNext - 1)
+                End If
+                ' Mono runs no Tick while one is running, so a dialog that the answer opens must
+                ' be reached after this Tick returns.
+                frmTop.BeginInvoke(Sub() answer(frmTop))
+            End Sub
+        tmrAnswer.Start()
+        Try
+            job()
+        Finally
+            tmrAnswer.Stop()
+            tmrAnswer.Dispose()
+        End Try
+        Return lstSeen
+    End Function
+
+    ''' <summary>
+    ''' An answer that closes the dialog with this result (a message box's Yes, No, OK, Cancel).
+    ''' </summary>
+    Public Function Press(ByVal result As DialogResult) As Action(Of Form)
+        Return Sub(f) f.DialogResult = result
+    End Function
+
+End Module
