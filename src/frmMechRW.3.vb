@@ -34,7 +34,7 @@ Partial Friend Class frmMechRW
         If Not cfgConfiguration.FirstTime Then
 
             'Set the active tab
-            Me.tabMechRW.SelectedIndex = 3
+            Me.tabMechRW.SelectedIndex = 1
 
             'Display the last camera location
             Me.txtCamera.Text = My.Settings.strCamera
@@ -238,7 +238,6 @@ Partial Friend Class frmMechRW
                 tg.DrawString("No Thumbnail Available", New System.Drawing.Font("Microsoft Sans Serif", CSng(6 * cfgConfiguration.ImageSize / 100), FontStyle.Regular, GraphicsUnit.Point), Drawing.Brushes.Black, 10, cfgConfiguration.ImageSize / 2)
                 inPictureBox.BackgroundImage = TextBmp
                 tg.Dispose()
-                TextBmp.Dispose()
             Else
                 Dim callb As New System.Drawing.Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback)
                 Dim imgTemp As Bitmap

@@ -425,9 +425,9 @@ Partial Friend Class frmMechRW
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
                 MsgBox("Can't open the Road Worthy database.  Exception reports '" & ex.Message & "'", MsgBoxStyle.Critical, "Config Error")
-                ' On failure the tab at index 3 is selected and cboCode is left empty after the
+                ' On failure the Image Pool tab is selected and cboCode is left empty after the
                 ' Clear above.
-                tabMechRW.SelectedIndex = 3
+                tabMechRW.SelectedIndex = 1
                 Exit Sub
             End Try
 
@@ -467,7 +467,7 @@ Partial Friend Class frmMechRW
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
                 MsgBox("Can't open the Road Worthy database.  Exception reports '" & ex.Message & "'", MsgBoxStyle.Critical, "Config Error")
-                tabMechRW.SelectedIndex = 3
+                tabMechRW.SelectedIndex = 1
                 Exit Sub
             End Try
 

@@ -69,13 +69,13 @@ Public Class frmRWC
             ' A stored date whose text equals this value counts as no date, and the picker keeps
             ' its default. The match is on text, so it depends on the culture's date format.
             If (strVisit <> String.Empty) And (strVisit <> "1/01/2001 12:00:00 AM") Then
-                ' Setting Text raises ValueChanged, which copies the date into txtFirstVisit.
-                dtpFirstVisit.Text = strVisit
+                ' Setting Value raises ValueChanged, which copies the date into txtFirstVisit.
+                dtpFirstVisit.Value = CDate(strVisit)
             End If
 
             strVisit = accReader("SecondVisitDate").ToString
             If (strVisit <> String.Empty) And (strVisit <> "1/01/2001 12:00:00 AM") Then
-                dtpSecondVisit.Text = strVisit
+                dtpSecondVisit.Value = CDate(strVisit)
             End If
 
         End If

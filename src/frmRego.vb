@@ -171,6 +171,23 @@ Public Class frmRego
 	''' </summary>
 	''' <remarks></remarks>
 	Public Sub UpdateRecord()
+		Dim cnTemp As New OleDbConnection
+		Dim CmdTemp As OleDbCommand
+
+		cnTemp.ConnectionString = GetConnectString()
+		If cnTemp.ConnectionString = String.Empty Then
+			'No connection, the error has already been displayed
+		Else
+			cnTemp.Open()
+			' OLE DB binds the ? markers by position: the SET values first, then the registration.
+			CmdTemp = New OleDbCommand("UPDATE VEHICLE SET ShortSpec00Text = ?, ShortSpec01Text = ?, CustomerName = ? WHERE Code = ?", cnTemp)
+			CmdTemp.Parameters.AddWithValue("@ShortSpec00Text", strMake)
+			CmdTemp.Parameters.AddWithValue("@ShortSpec01Text", strModel)
+			CmdTemp.Parameters.AddWithValue("@CustomerName", strCustomer)
+			CmdTemp.Parameters.AddWithValue("@Code", strRego)
+			CmdTemp.ExecuteNonQuery()
+			cnTemp.Close()
+		End If
 	End Sub
 
 	''' <summary>

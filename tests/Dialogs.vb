@@ -14,6 +14,7 @@ Friend Module Dialogs
     Public Function Answering(ByVal job As Action, ByVal ParamArray answers() As Action(Of Form)) As List(Of String)
         Dim lstSeen As New List(Of String)
         Dim frmLast As Form = Nothing
+        Dim exAnswer As Exception = Nothing
         Dim intNext As Integer = 0
         Dim tmrAnswer As New Timer With {.Interval = 50}
         AddHandler tmrAnswer.Tick,
@@ -33,7 +34,16 @@ Friend Module Dialogs
                 End If
                 ' Mono runs no Tick while one is running, so a dialog that the answer opens must
                 ' be reached after this Tick returns.
-                frmTop.BeginInvoke(Sub() answer(frmTop))
+                frmTop.BeginInvoke(
+                    Sub()
+                        Try
+                            answer(frmTop)
+                        Catch exFailed As Exception
+                            ' A failed check inside an answer closes its dialog and fails the test.
+                            If exAnswer Is Nothing Then exAnswer = exFailed
+                            frmTop.DialogResult = DialogResult.Cancel
+                        End Try
+                    End Sub)
             End Sub
         tmrAnswer.Start()
         Try
@@ -42,6 +52,7 @@ Friend Module Dialogs
             tmrAnswer.Stop()
             tmrAnswer.Dispose()
         End Try
+        If exAnswer IsNot Nothing Then Throw exAnswer
         Return lstSeen
     End Function
 

@@ -1,16 +1,96 @@
 Imports Microsoft.Win32
 
 ''' <summary>
-''' A fresh folder for one test, and a fresh trial in the (test HOME's) registry.
+''' A fresh folder for one test, the picture database, photos, and the main form started as the
+''' program starts it (in the test HOME's settings and registry).
 ''' </summary>
 Friend Module TestPlace
 
     Public Const TRIAL_KEY As String = "Software\Classes\VirtualStore\MACHINE\SOFTWARE\Btrieve Technologies\Microkernel Workstation Engine"
 
+    ''' <summary>
+    ''' Mono saves a setting that was never read as an empty value, and the test host's config
+    ''' gives it no defaults. The program's start reads its settings before any save; so do the tests.
+    ''' </summary>
+    Sub New()
+        For Each objProperty As System.Configuration.SettingsProperty In Global.MechRW.My.Settings.Properties
+            Dim objValue As Object = Global.MechRW.My.Settings(objProperty.Name)
+        Next
+    End Sub
+
     Public Function NewFolder() As String
         Dim strFolder As String = Path.Combine(Path.GetTempPath(), "MechRW.Tests", Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(strFolder)
         Return strFolder
+    End Function
+
+    ''' <summary>
+    ''' The picture database made from the shipped schema with sqlite3, as README says, plus rows.
+    ''' </summary>
+    Public Function NewPictureDatabase(ByVal strFolder As String, ByVal ParamArray strRows() As String) As String
+        Dim strDatabase As String = Path.Combine(strFolder, "MechRW.accdb")
+        Dim strSchema As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MechRW.sql")
+        RunSqlite(strDatabase, File.ReadAllText(strSchema) & String.Join(";" & vbLf, strRows) & ";")
+        Return strDatabase
+    End Function
+
+    ''' <summary>
+    ''' One query's rows as sqlite3 prints them, columns split by |.
+    ''' </summary>
+    Public Function QueryValue(ByVal strDatabase As String, ByVal strSql As String) As String
+        Return RunSqlite(strDatabase, strSql & ";")
+    End Function
+
+    Private Function RunSqlite(ByVal strDatabase As String, ByVal strInput As String) As String
+        Dim psi As New ProcessStartInfo("sqlite3", """" & strDatabase & """") With {
+            .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
+        Using objSqlite As Process = Process.Start(psi)
+            objSqlite.StandardInput.Write(strInput)
+            objSqlite.StandardInput.Close()
+            Dim strOut As String = objSqlite.StandardOutput.ReadToEnd.Trim
+            objSqlite.WaitForExit()
+            Return strOut
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Options saved for Access mode with folders under strFolder, a running trial, then the main
+    ''' form made and shown as the program does, which lists the vehicles and the image pool.
+    ''' </summary>
+    Public Function StartMain(ByVal strFolder As String, ByVal strDatabase As String) As frmMechRW
+        ' As after the program's first start, which upgrades the settings once before they are set.
+        Global.MechRW.My.Settings.UpgradeSettings = False
+        Configuration.ResetToDefaults()
+        Dim cfgOptions As New Configuration
+        cfgOptions.ImageDirectory = Path.Combine(strFolder, "Images")
+        cfgOptions.ImagePoolDirectory = Path.Combine(strFolder, "Pool")
+        cfgOptions.DatabasePath = strDatabase
+        cfgOptions.FirstTime = False
+        cfgOptions.Save()
+        Directory.CreateDirectory(cfgOptions.ImagePoolDirectory)
+        Global.MechRW.My.Settings.strCamera = Path.Combine(strFolder, "Camera")
+        ClearTrial()
+        Authorisation.SetLastRun()
+        Dim frmMain As frmMechRW = Global.MechRW.My.MyProject.Forms.frmMechRW
+        frmMain.Show()
+        ' The start ends in Shown, which Mono may raise a little after Show returns.
+        Dim dteGiveUp As Date = Date.Now.AddSeconds(10)
+        Do
+            Application.DoEvents()
+        Loop Until frmMain.txtCamera.Text <> String.Empty OrElse Date.Now > dteGiveUp
+        Return frmMain
+    End Function
+
+    ''' <summary>
+    ''' A small JPEG photo.
+    ''' </summary>
+    Public Function NewPhoto(ByVal strFolder As String, ByVal strName As String) As String
+        Directory.CreateDirectory(strFolder)
+        Dim strFile As String = Path.Combine(strFolder, strName)
+        Using bmpPhoto As New Bitmap(64, 48)
+            bmpPhoto.Save(strFile, Imaging.ImageFormat.Jpeg)
+        End Using
+        Return strFile
     End Function
 
     Public Sub ClearTrial()
