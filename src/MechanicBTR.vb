@@ -38,7 +38,7 @@ Public Class MechanicBTR
     ByVal Cursor As Byte(),
     ByRef DataBuffer As MechanicStructures.CustomerType,
     ByRef DataBufferLength As Short,
-    ByRef KeyBuffer As String,
+    ByVal KeyBuffer As String,
     ByVal KeyLength As Short,
     ByVal KeyNum As Short) As Short
 
@@ -53,7 +53,7 @@ Public Class MechanicBTR
     ByVal Cursor As Byte(),
     ByRef DataBuffer As MechanicStructures.VehicleType,
     ByRef DataBufferLength As Short,
-    ByRef KeyBuffer As String,
+    ByVal KeyBuffer As String,
     ByVal KeyLength As Short,
     ByVal KeyNum As Short) As Short
 

@@ -54,10 +54,10 @@ Friend Module TestPlace
     End Function
 
     ''' <summary>
-    ''' Options saved for Access mode with folders under strFolder, a running trial, then the main
+    ''' Options saved with folders under strFolder (Mechanic mode when a company folder is given), a running trial, then the main
     ''' form made and shown as the program does, which lists the vehicles and the image pool.
     ''' </summary>
-    Public Function StartMain(ByVal strFolder As String, ByVal strDatabase As String) As frmMechRW
+    Public Function StartMain(ByVal strFolder As String, ByVal strDatabase As String, Optional ByVal strMechanicCompany As String = "") As frmMechRW
         ' As after the program's first start, which upgrades the settings once before they are set.
         Global.MechRW.My.Settings.UpgradeSettings = False
         Configuration.ResetToDefaults()
@@ -66,6 +66,8 @@ Friend Module TestPlace
         cfgOptions.ImagePoolDirectory = Path.Combine(strFolder, "Pool")
         cfgOptions.DatabasePath = strDatabase
         cfgOptions.FirstTime = False
+        cfgOptions.UseMechanic = strMechanicCompany <> String.Empty
+        cfgOptions.MechanicCompanyDirectory = strMechanicCompany
         cfgOptions.Save()
         Directory.CreateDirectory(cfgOptions.ImagePoolDirectory)
         Global.MechRW.My.Settings.strCamera = Path.Combine(strFolder, "Camera")
