@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 Public Class AuthorisationTests
 
     Private Shared ReadOnly strNumbersBesideProgram As String = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath), "NUMBERS.MCH")
@@ -62,8 +60,7 @@ Public Class AuthorisationTests
     <InlineData(17, Authorisation.TrialAuthorityCodes.IN_WARNING_PERIOD)>
     <InlineData(31, Authorisation.TrialAuthorityCodes.NOT_AUTHORISED)>
     Public Sub TrialWarnsAfterSixteenDaysAndEndsAfterThirty(ByVal intDaysAgo As Integer, ByVal intExpected As Authorisation.TrialAuthorityCodes)
-        Dim intStartDay As Integer = CInt(Date.Today.AddDays(-intDaysAgo).Subtract(New Date(1, 1, 1)).TotalDays)
-        Registry.SetValue("HKEY_CURRENT_USER\" & TRIAL_KEY, "ShellID", CInt(Authorisation.BamboozleNumber(intStartDay)))
+        StartTrial(intDaysAgo)
         Assert.Equal(intExpected, New Authorisation(False, String.Empty, False).CheckTrialPeriod)
     End Sub
 

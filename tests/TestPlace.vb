@@ -57,7 +57,7 @@ Friend Module TestPlace
     ''' Options saved with folders under strFolder (Mechanic mode when a company folder is given), a running trial, then the main
     ''' form made and shown as the program does, which lists the vehicles and the image pool.
     ''' </summary>
-    Public Function StartMain(ByVal strFolder As String, ByVal strDatabase As String, Optional ByVal strMechanicCompany As String = "") As frmMechRW
+    Public Function StartMain(ByVal strFolder As String, ByVal strDatabase As String, Optional ByVal strMechanicCompany As String = "", Optional ByVal intTrialDaysAgo As Integer = 0) As frmMechRW
         ' As after the program's first start, which upgrades the settings once before they are set.
         Global.MechRW.My.Settings.UpgradeSettings = False
         Configuration.ResetToDefaults()
@@ -73,6 +73,7 @@ Friend Module TestPlace
         Global.MechRW.My.Settings.strCamera = Path.Combine(strFolder, "Camera")
         ClearTrial()
         Authorisation.SetLastRun()
+        If intTrialDaysAgo > 0 Then StartTrial(intTrialDaysAgo)
         Dim frmMain As frmMechRW = Global.MechRW.My.MyProject.Forms.frmMechRW
         frmMain.Show()
         ' The start ends in Shown, which Mono may raise a little after Show returns.
@@ -97,6 +98,14 @@ Friend Module TestPlace
 
     Public Sub ClearTrial()
         Registry.CurrentUser.DeleteSubKeyTree(TRIAL_KEY, False)
+    End Sub
+
+    ''' <summary>
+    ''' A trial that started this many days ago, kept in the registry as the program keeps it.
+    ''' </summary>
+    Public Sub StartTrial(ByVal intDaysAgo As Integer)
+        Dim intStartDay As Integer = CInt(Date.Today.AddDays(-intDaysAgo).Subtract(New Date(1, 1, 1)).TotalDays)
+        Registry.SetValue("HKEY_CURRENT_USER\" & TRIAL_KEY, "ShellID", CInt(Authorisation.BamboozleNumber(intStartDay)))
     End Sub
 
 End Module
