@@ -27,10 +27,23 @@ Public Class PortableDevice
     End Sub
 
     ''' <summary>
-    ''' The device's root folder.
+    ''' The device's root folder ("DEVICE" in Windows Portable Devices) with the objects directly in it.
     ''' </summary>
     Public Function GetContents() As PortableDeviceFolder
-        Return New PortableDeviceFolder(Me._deviceId, Me._deviceId)
+        Dim objRoot As New PortableDeviceFolder("DEVICE", "DEVICE")
+        Dim objContent As IPortableDeviceContent = Nothing
+        Dim objObjectIds As IEnumPortableDeviceObjectIDs = Nothing
+        Dim strObjectId As String = Nothing
+        Dim intFetched As UInteger = 0
+
+        Me._device.Content(objContent)
+        objContent.EnumObjects(0, objRoot.Id, Nothing, objObjectIds)
+        objObjectIds.Next(1, strObjectId, intFetched)
+        Do While intFetched > 0
+            objRoot.Files.Add(New PortableDeviceFile(strObjectId, strObjectId))
+            objObjectIds.Next(1, strObjectId, intFetched)
+        Loop
+        Return objRoot
     End Function
 
 End Class

@@ -3,11 +3,8 @@
 ''' </summary>
 Public Class frmPictureDetails
 
-    Private cfgConfiguration As Configuration
-
     Public Sub New(ByVal inConfig As Configuration, ByVal strFileName As String)
         InitializeComponent()
-        cfgConfiguration = inConfig
         txtFileName.Text = strFileName
         ShowPictureRecord(strFileName)
     End Sub

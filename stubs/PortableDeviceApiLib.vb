@@ -31,8 +31,20 @@ Namespace PortableDeviceApiLib
             Throw New Runtime.InteropServices.COMException("Portable device '" & pszPnPDeviceID & "' is not attached.")
         End Sub
 
+        Public Sub Content(ByRef ppContent As IPortableDeviceContent)
+            Throw New Runtime.InteropServices.COMException("No portable device is open.")
+        End Sub
+
         Public Sub Close()
         End Sub
     End Class
+
+    Public Interface IPortableDeviceContent
+        Sub EnumObjects(ByVal dwFlags As UInteger, ByVal pszParentObjectID As String, ByVal pFilter As Object, ByRef ppEnum As IEnumPortableDeviceObjectIDs)
+    End Interface
+
+    Public Interface IEnumPortableDeviceObjectIDs
+        Sub [Next](ByVal cObjects As UInteger, ByRef pObjIDs As String, ByRef pcFetched As UInteger)
+    End Interface
 
 End Namespace
