@@ -8,15 +8,6 @@ Friend Module TestPlace
 
     Public Const TRIAL_KEY As String = "Software\Classes\VirtualStore\MACHINE\SOFTWARE\Btrieve Technologies\Microkernel Workstation Engine"
 
-    ''' <summary>
-    ''' Mono saves a setting that was never read as an empty value, and the test host's config
-    ''' gives it no defaults. The program's start reads its settings before any save; so do the tests.
-    ''' </summary>
-    Sub New()
-        For Each objProperty As System.Configuration.SettingsProperty In Global.MechRW.My.Settings.Properties
-            Dim objValue As Object = Global.MechRW.My.Settings(objProperty.Name)
-        Next
-    End Sub
 
     Public Function NewFolder() As String
         Dim strFolder As String = Path.Combine(Path.GetTempPath(), "MechRW.Tests", Guid.NewGuid.ToString("N"))
