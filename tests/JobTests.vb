@@ -31,10 +31,7 @@ Public Class JobTests
         Dim lstSeen = Answering(
             Sub()
                 frmMain.Show()
-                Dim dteGiveUp As Date = Date.Now.AddSeconds(10)
-                Do
-                    Application.DoEvents()
-                Loop Until Not New Configuration().FirstTime OrElse Date.Now > dteGiveUp
+                PumpEventsUntil(Function() Not New Configuration().FirstTime)
             End Sub,
             Press(DialogResult.Cancel),
             Press(DialogResult.OK),

@@ -68,12 +68,19 @@ Friend Module TestPlace
         Dim frmMain As frmMechRW = Global.MechRW.My.MyProject.Forms.frmMechRW
         frmMain.Show()
         ' The start ends in Shown, which Mono may raise a little after Show returns.
+        PumpEventsUntil(Function() frmMain.txtCamera.Text <> String.Empty)
+        Return frmMain
+    End Function
+
+    ''' <summary>
+    ''' Runs the message loop until the condition holds, or ten seconds have gone.
+    ''' </summary>
+    Public Sub PumpEventsUntil(ByVal isDone As Func(Of Boolean))
         Dim dteGiveUp As Date = Date.Now.AddSeconds(10)
         Do
             Application.DoEvents()
-        Loop Until frmMain.txtCamera.Text <> String.Empty OrElse Date.Now > dteGiveUp
-        Return frmMain
-    End Function
+        Loop Until isDone() OrElse Date.Now > dteGiveUp
+    End Sub
 
     ''' <summary>
     ''' A small JPEG photo.
