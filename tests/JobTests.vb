@@ -23,10 +23,20 @@ Public Class JobTests
 
     <Fact>
     Public Sub FirstStartAsksForMechanicThenOptionsAndOpensOnTheImagePool()
-        Configuration.ResetToDefaults()
-        Global.MechRW.My.Settings.UpgradeSettings = False
+        ForgetSettings()
         ClearTrial()
         NewPhoto(Path.Combine(strFolder, "Pool"), "A.JPG")
+        ' A first start cancelled in Options exits, and the next start is a first start again.
+        frmMain = Global.MechRW.My.MyProject.Forms.frmMechRW
+        Dim lstCancelled = Answering(
+            Sub()
+                frmMain.Show()
+                PumpEventsUntil(Function() frmMain.IsDisposed)
+            End Sub,
+            Press(DialogResult.Cancel), Press(DialogResult.OK), Press(DialogResult.Cancel), Press(DialogResult.OK))
+        Assert.Equal("Configuration Error", lstCancelled.Last)
+        Global.MechRW.My.Settings.Reload()
+
         frmMain = Global.MechRW.My.MyProject.Forms.frmMechRW
         Dim lstSeen = Answering(
             Sub()

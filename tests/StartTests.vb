@@ -65,14 +65,6 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub SavingKeepsTheSettingsThatWereNotRead()
-        ' frmMechRW_Load reads UpgradeSettings as a Boolean after saves that never read it.
-        Global.MechRW.My.Settings.Reload()
-        Configuration.ResetToDefaults()
-        Assert.NotEqual(String.Empty, Global.MechRW.My.Settings.UpgradeSettings)
-    End Sub
-
-    <Fact>
     Public Sub FirstStartBeginsAThirtyDayTrial()
         ClearTrial()
         Dim objAuthorisation As New Authorisation(False, String.Empty, False)

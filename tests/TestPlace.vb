@@ -73,6 +73,20 @@ Friend Module TestPlace
     End Function
 
     ''' <summary>
+    ''' As on a new machine: the tests' own settings file (in a folder named after this assembly)
+    ''' is deleted and the settings reloaded, so none of them has been set.
+    ''' </summary>
+    Public Sub ForgetSettings()
+        Dim strStore As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+        For Each strCompany As String In Directory.GetDirectories(strStore)
+            For Each strSettings As String In Directory.GetDirectories(strCompany, "MechRW.Tests_*")
+                File.Delete(Path.Combine(strSettings, "user.config"))
+            Next
+        Next
+        Global.MechRW.My.Settings.Reload()
+    End Sub
+
+    ''' <summary>
     ''' Runs the message loop until the condition holds, or ten seconds have gone.
     ''' </summary>
     Public Sub PumpEventsUntil(ByVal isDone As Func(Of Boolean))
