@@ -53,7 +53,9 @@ Public Class frmImage
     'close the image form on click
     Private Sub picImage_Click(sender As Object, e As EventArgs) Handles picImage.Click
         Me.picImage.Image = Nothing
-        ' The form has no border, so clicking the picture is how it closes.
+        ' The form has no border, so clicking the picture is how it closes. Close ends the dialog
+        ' and re-enables its owner under Mono too; Dispose alone does not.
+        Me.Close()
         Me.Dispose()
     End Sub
 

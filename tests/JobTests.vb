@@ -145,9 +145,12 @@ Public Class JobTests
 
         Answering(AddressOf frmMain.EnlargeToolStripMenuItem.PerformClick,
             Sub(f)
-                Assert.Equal(CInt(Screen.PrimaryScreen.Bounds.Width * 0.9), DirectCast(f, frmImage).picImage.Image.Width)
-                f.DialogResult = DialogResult.Cancel
+                Dim picEnlarged As PictureBox = DirectCast(f, frmImage).picImage
+                Assert.Equal(CInt(Screen.PrimaryScreen.Bounds.Width * 0.9), picEnlarged.Image.Width)
+                ' A click on the picture closes it.
+                GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(picEnlarged, {EventArgs.Empty})
             End Sub)
+        Assert.True(frmMain.Enabled)
         Answering(AddressOf frmMain.DetailsToolStripMenuItem.PerformClick,
             Sub(f)
                 Assert.Contains("no picture ID", DirectCast(f, frmPictureDetails).lblStatus.Text)
