@@ -120,6 +120,8 @@ Partial Friend Class frmMechRW
             My.Settings.Save()
         End If
         cfgConfiguration = New Configuration
+        ' Mono centres a CenterScreen form after Load, which would move it off the saved place.
+        Me.StartPosition = FormStartPosition.Manual
         Me.DesktopBounds = My.Settings.rectDeskTopBounds
         ' Location is applied after DesktopBounds, so the saved location overrides the position
         ' held in the bounds while the size is kept.

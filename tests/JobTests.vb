@@ -66,7 +66,8 @@ Public Class JobTests
         frmMain.Location = New Point(40, 50)
         frmMain.Close()
         Assert.Equal(New Point(40, 50), Global.MechRW.My.Settings.pointDeskTopLocation)
-        frmMain = Nothing
+        frmMain = StartMain(strFolder, strDatabase)
+        Assert.Equal(New Point(40, 50), frmMain.Location)
     End Sub
 
     <Fact>
