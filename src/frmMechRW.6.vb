@@ -94,7 +94,7 @@ Partial Friend Class frmMechRW
                     cboCode.SelectedIndex = cboCode.Items.IndexOf(lstVehicleList(0).Code)
                 End If
             Else
-                MessageBox.Show("No vehicles found that match " & cboCode.Text, "No match found", _
+                MessageBox.Show("No vehicles found that match " & strSearchName, "No match found", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             End If
@@ -175,7 +175,7 @@ Partial Friend Class frmMechRW
                     cboCode.SelectedIndex = cboCode.Items.IndexOf(lstVehicleList(0).Code)
                 End If
             Else
-                MessageBox.Show("No vehicles found that match " & cboCode.Text, "No match found", _
+                MessageBox.Show("No vehicles found that match " & strSearchName, "No match found", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             End If

@@ -63,4 +63,25 @@ Friend Module Dialogs
         Return Sub(f) f.DialogResult = result
     End Function
 
+    ''' <summary>
+    ''' An answer that types into a text prompt (frmTextPrompt) and presses its OK.
+    ''' </summary>
+    Public Function Typing(ByVal strText As String) As Action(Of Form)
+        Return Sub(f)
+                   DirectCast(f, frmTextPrompt).cboTextPrompt.Text = strText
+                   DirectCast(f, frmTextPrompt).OK_Button.PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>
+    ''' An answer that checks a message box's text (as Mono's message box form holds it), then
+    ''' presses OK.
+    ''' </summary>
+    Public Function PressOKOnMessage(ByVal strText As String) As Action(Of Form)
+        Return Sub(f)
+                   Assert.Equal(strText, f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f))
+                   f.DialogResult = DialogResult.OK
+               End Sub
+    End Function
+
 End Module

@@ -122,6 +122,8 @@ Public Class MechanicTests
                 frmPrompt.OK_Button.PerformClick()
             End Sub)
         Assert.Equal("XYZ789", frmMain.cboCode.Text)
+
+        Answering(AddressOf frmMain.FindByCustomerToolStripMenuItem.PerformClick, Typing("nobody"), PressOKOnMessage("No vehicles found that match NOBODY"))
     End Sub
 
 End Class

@@ -204,6 +204,8 @@ Public Class PictureDatabaseTests
             End Sub)
         Assert.Equal("XYZ789", frmMain.cboCode.Text)
         Assert.Equal("MAZDA", frmMain.txtMake.Text)
+
+        Answering(AddressOf frmMain.FindByCustomerToolStripMenuItem.PerformClick, Typing("nobody"), PressOKOnMessage("No vehicles found that match NOBODY"))
     End Sub
 
     <Fact>
