@@ -192,10 +192,7 @@ Public Class PictureDatabaseTests
     Public Sub FindByCustomerChoosesAmongTheCustomersVehicles()
         frmMain = StartMain(strFolder, strDatabase)
         Dim lstSeen = Answering(AddressOf frmMain.FindByCustomerToolStripMenuItem.PerformClick,
-            Sub(f)
-                DirectCast(f, frmTextPrompt).cboTextPrompt.Text = "smith"
-                DirectCast(f, frmTextPrompt).OK_Button.PerformClick()
-            End Sub,
+            Typing("smith"),
             Sub(f)
                 Dim frmChoose = DirectCast(f, frmTableSelect)
                 Assert.Equal(2, frmChoose.gridSelection.Rows.Count)
@@ -212,10 +209,7 @@ Public Class PictureDatabaseTests
     Public Sub FindByRwcSelectsItsVehicleAndCertificate()
         frmMain = StartMain(strFolder, strDatabase)
         Answering(AddressOf frmMain.FindByRWCToolStripMenuItem.PerformClick,
-            Sub(f)
-                DirectCast(f, frmTextPrompt).cboTextPrompt.Text = "rw1"
-                DirectCast(f, frmTextPrompt).OK_Button.PerformClick()
-            End Sub)
+            Typing("rw1"))
         Assert.Equal("ABC123", frmMain.cboCode.Text)
         Assert.Equal("RW1", frmMain.cboRoadWCNo.Text)
         Assert.Same(frmMain.tpgRoadWorthy, frmMain.tabMechRW.SelectedTab)
