@@ -13,7 +13,7 @@ Public Class MechanicBTR
 
     'Used by BtrCall routine
     Private DataBufferLen As Integer      'Requested size of data to be written/required to be read
-    Private KeyBuffer As String           'could be 0 bytes long
+    Private KeyBuffer As String           'Key value; get first/next write the record's key into it
     Private KeyBufferLen As Integer       'Length of KeyPath
     Private KeyNum As Integer
     Private OpCode As Integer
@@ -188,7 +188,8 @@ Public Class MechanicBTR
 
     Public Function GetVehicles() As List(Of MechanicStructures.VehicleType_Short)
         OpenBTR_Vehicle()
-        KeyBuffer = ""
+        ' Room for the longest Btrieve key (255), which get first/next return here.
+        KeyBuffer = Space(255)
         KeyBufferLen = KeyBuffer.Length
         KeyNum = 0
         Dim count As Integer = 0 'Index array
@@ -220,7 +221,8 @@ Public Class MechanicBTR
     End Function
     Public Function GetVehiclesRegoCreatedNum() As List(Of MechanicStructures.VehicleType_ShortSpec)
         OpenBTR_Vehicle()
-        KeyBuffer = ""
+        ' Room for the longest Btrieve key (255), which get first/next return here.
+        KeyBuffer = Space(255)
         KeyBufferLen = KeyBuffer.Length
         KeyNum = 0
         Dim count As Integer = 0 'Index array

@@ -2,8 +2,9 @@
  * Stand-in for the Btrieve engine's wbtrv32.dll, which exists only on Windows. Built into
  * libwbtrv32.so beside MechRW.exe, where Mono looks for wbtrv32.dll. BTRCALL does the operations
  * that MechanicBTR uses: 0 open, 1 close, 5 get equal, 6 get next, 12 get first (next and first
- * in file order). Statuses: 0 done, 1 unknown operation, 4 key not found, 9 end of file,
- * 3 file not open, 12 file not found, 22 data buffer too short.
+ * in file order; both return the record's key in the key buffer). Statuses: 0 done, 1 unknown
+ * operation, 4 key not found, 9 end of file, 3 file not open, 12 file not found, 21 key buffer
+ * too short, 22 data buffer too short.
  *
  * File layout (this stand-in's own, little-endian):
  *   uint32 record length, uint32 number of keys,
@@ -99,8 +100,11 @@ short BTRCALL(short operation, unsigned char *pos_block, void *data, short *data
         return get_equal(state, data, data_length, key, key_length, key_number);
     case B_GET_FIRST:
     case B_GET_NEXT:
+        if (key_number < 0 || (uint32_t)key_number >= state->key_count) return 4;
+        if ((uint32_t)key_length < state->keys[key_number][1]) return 21;
         record = malloc(state->record_length);
         status = read_record(state, operation == B_GET_FIRST ? 0 : state->position + 1, data, data_length, record);
+        if (status == 0) memcpy(key, record + state->keys[key_number][0], state->keys[key_number][1]);
         free(record);
         return status;
     default:
