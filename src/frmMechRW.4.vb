@@ -246,31 +246,34 @@ Partial Class frmMechRW
 
         If cfgConfiguration.UseMechanic Then
             Dim FirstItem As MechanicStructures.VehicleType_ShortSpec
-            ' boolFoundVehicle is set below whether or not the list held a match.
+            ' A code not in the list gives the type's default: no Code and created number 0.
             FirstItem = FindVehcileInMechanicList(cboCode.Text)
             txtCustomer.Text = FirstItem.OwnerCode
             strCurrentMechanicCreatedNumber = CStr(FirstItem.CreatedNumber)
 
-
-            Dim intMakeModel As Integer = 0
-            For Each itmSpec As MechanicStructures.ShortSpecType In FirstItem.ShortSpec
-                ' Heading and Text are converted from character arrays to strings. Only the
-                ' heading is trimmed and upper-cased before comparing.
-                Dim strHeading As String = New String(itmSpec.Heading).Trim.ToUpper
-                Dim strText As String = New String(itmSpec.Text)
-                If strHeading = "MAKE" Then
-                    txtMake.Text = strText
-                    intMakeModel += 1
-                ElseIf strHeading = "MODEL" Then
-                    txtModel.Text = strText
-                    intMakeModel += 1
-                End If
-                ' Stops after two MAKE or MODEL headings have been counted.
-                If intMakeModel = 2 Then
-                    Exit For
-                End If
-            Next
-            boolFoundVehicle = True
+            If FirstItem.Code Is Nothing Then
+                MessageBox.Show("No vehicles found that match " & cboCode.Text, "No match found", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Else
+                Dim intMakeModel As Integer = 0
+                For Each itmSpec As MechanicStructures.ShortSpecType In FirstItem.ShortSpec
+                    ' Heading and Text are converted from character arrays to strings. Only the
+                    ' heading is trimmed and upper-cased before comparing.
+                    Dim strHeading As String = New String(itmSpec.Heading).Trim.ToUpper
+                    Dim strText As String = New String(itmSpec.Text)
+                    If strHeading = "MAKE" Then
+                        txtMake.Text = strText
+                        intMakeModel += 1
+                    ElseIf strHeading = "MODEL" Then
+                        txtModel.Text = strText
+                        intMakeModel += 1
+                    End If
+                    ' Stops after two MAKE or MODEL headings have been counted.
+                    If intMakeModel = 2 Then
+                        Exit For
+                    End If
+                Next
+                boolFoundVehicle = True
+            End If
         Else
             'execute a query
             Dim objCommand As New OleDbCommand( _

@@ -109,6 +109,9 @@ Public Class MechanicTests
         Assert.Equal("MAZDA     ", frmMain.txtMake.Text)
         Assert.Equal("THREE     ", frmMain.txtModel.Text)
         Assert.Equal("JONES", frmMain.txtCustomer.Text)
+
+        frmMain.cboCode.Text = "NOPE1"
+        Assert.Equal({"No match found"}, Answering(AddressOf frmMain.FindVehicle))
     End Sub
 
     <Fact>
