@@ -250,7 +250,13 @@ Public Class frmRego
 					CmdTemp.Parameters.AddWithValue("@ShortSpec00Text", strMake)
 					CmdTemp.Parameters.AddWithValue("@ShortSpec01Text", strModel)
 					CmdTemp.Parameters.AddWithValue("@CustomerName", strCustomer)
-					Dim intRetVal As Integer = CmdTemp.ExecuteNonQuery
+					Dim intRetVal As Integer
+					Try
+						intRetVal = CmdTemp.ExecuteNonQuery
+					Catch exInsert As System.Exception
+						' For example a registration that VEHICLE already holds.
+						MessageBox.Show("Error inserting record into database. Error is : " + exInsert.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+					End Try
 					If intRetVal > 1 Then
 						MessageBox.Show("Error inserting record into database. Error code = " + intRetVal.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 						Exit Sub

@@ -48,21 +48,17 @@ Public Class PictureDatabaseTests
     <Fact>
     Public Sub NewVehicleAndEditVehicleSaveTheRow()
         frmMain = StartMain(strFolder, strDatabase)
+        Dim enterVehicle = Function(strMake As String, strModel As String, strCustomer As String) New Action(Of Form)(
+            Sub(f)
+                Dim frmVehicle = DirectCast(f, frmRego)
+                frmVehicle.txtMake.Text = strMake
+                frmVehicle.txtModel.Text = strModel
+                frmVehicle.txtCustomer.Text = strCustomer
+                frmVehicle.OK_Button.PerformClick()
+            End Sub)
         frmMain.cboCode.Text = "NEW1"
         Answering(AddressOf frmMain.btnNewRego.PerformClick,
-            Sub(f)
-                Dim frmVehicle = DirectCast(f, frmRego)
-                frmVehicle.OK_Button.PerformClick()
-            End Sub,
-            Press(DialogResult.OK),
-            Sub(f)
-                Dim frmVehicle = DirectCast(f, frmRego)
-                frmVehicle.txtMake.Text = "TOYOTA"
-                frmVehicle.txtModel.Text = "COROLLA"
-                frmVehicle.txtCustomer.Text = "BROWN"
-                frmVehicle.OK_Button.PerformClick()
-            End Sub,
-            Press(DialogResult.Yes))
+            enterVehicle("", "", ""), Press(DialogResult.OK), enterVehicle("TOYOTA", "COROLLA", "BROWN"), Press(DialogResult.Yes))
         Assert.Equal("TOYOTA|COROLLA|BROWN", QueryValue(strDatabase, "SELECT ShortSpec00Text, ShortSpec01Text, CustomerName FROM VEHICLE WHERE Code = 'NEW1'"))
         Assert.Equal("NEW1", frmMain.cboCode.Text)
 
@@ -75,6 +71,13 @@ Public Class PictureDatabaseTests
             End Sub)
         Assert.Equal("TOYOTA|CAMRY|BROWN", QueryValue(strDatabase, "SELECT ShortSpec00Text, ShortSpec01Text, CustomerName FROM VEHICLE WHERE Code = 'NEW1'"))
         Assert.Equal("CAMRY", frmMain.txtModel.Text)
+
+        ' A registration that is already there is refused by the database, and said so.
+        frmMain.cboCode.Text = "XYZ789"
+        Dim lstSeen = Answering(AddressOf frmMain.btnNewRego.PerformClick,
+            enterVehicle("VW", "GOLF", "GREEN"), Press(DialogResult.Yes), Press(DialogResult.OK))
+        Assert.Equal({"Update Registration Details", "Add Vehicle", "Error"}, lstSeen.Take(3))
+        Assert.Equal("MAZDA", QueryValue(strDatabase, "SELECT ShortSpec00Text FROM VEHICLE WHERE Code = 'XYZ789'"))
     End Sub
 
     <Fact>
