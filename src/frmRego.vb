@@ -310,7 +310,7 @@ Public Class frmRego
 				End If
 				drResults2.Close()
 				cnTemp.Close()
-				cnTemp.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & cfgConfiguration.DatabasePath & ";"
+				cnTemp.ConnectionString = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & cfgConfiguration.DatabasePath & ";Jet OLEDB:Database Password=<DATABASE_PASSWORD>;"
 				cnTemp.Open()
 			Else
 				txtCustomer.Text = drResults.Item("CustomerName").ToString
