@@ -360,10 +360,13 @@ Partial Friend Class frmMechRW
         For Each objSourcePropertyItem In bmpOldPhoto.PropertyItems
             bmpNewPhoto.SetPropertyItem(objSourcePropertyItem)
         Next
-        objPropertyItem = bmpNewPhoto.PropertyItems(0)
         ' The first copied property item is reused as a template to write tag &H3EF0 holding the
-        ' picture ID. The source image must carry at least one property item, otherwise
-        ' PropertyItems(0) throws.
+        ' picture ID. A photo without any (a stripped image or a screenshot) gets a new item.
+        If bmpNewPhoto.PropertyItems.Length > 0 Then
+            objPropertyItem = bmpNewPhoto.PropertyItems(0)
+        Else
+            objPropertyItem = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(System.Drawing.Imaging.PropertyItem))
+        End If
         objPropertyItem.Id = &H3EF0
         ' Type 4 is a 32-bit LONG, and Len 4 matches the four bytes from GetBytes; for example ID
         ' 258 is stored as 02 01 00 00.
