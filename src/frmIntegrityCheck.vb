@@ -62,15 +62,20 @@ Public Class frmIntegrityCheck
                 ic.DoesTimeStampMatch = int1 = int2
 
                 bmImage = New Bitmap(ic.FileName)
-                ' A file without property 16112 makes GetPropertyItem throw.
-                proImageID = bmImage.GetPropertyItem(16112)
+                Try
+                    ' A file without property 16112 (an untagged or replaced photo) makes
+                    ' GetPropertyItem throw, and fails the ID check.
+                    proImageID = bmImage.GetPropertyItem(16112)
 
-                ' The first four bytes are read as an Int32 in the machine's byte order.
-                picIDFromFile = BitConverter.ToInt32(proImageID.Value, 0)
+                    ' The first four bytes are read as an Int32 in the machine's byte order.
+                    picIDFromFile = BitConverter.ToInt32(proImageID.Value, 0)
 
-                ic.DoesPicIDMatch = picIDFromFile = ic.PicID
-
-                bmImage.Dispose()
+                    ic.DoesPicIDMatch = picIDFromFile = ic.PicID
+                Catch exNoID As Exception
+                    ic.DoesPicIDMatch = False
+                Finally
+                    bmImage.Dispose()
+                End Try
             Else
                 ' A missing file fails all three checks, so every check column shows X.
                 ic.DoesTimeStampMatch = False

@@ -219,16 +219,20 @@ Public Class PictureDatabaseTests
     End Sub
 
     <Fact>
-    Public Sub IntegrityCheckMarksAMissingFile()
+    Public Sub IntegrityCheckMarksAMissingFileAndAPhotoWithoutItsID()
         Dim strGone As String = Path.Combine(strFolder, "gone.JPG")
+        Dim strUntagged As String = NewPhoto(strFolder, "untagged.JPG")
         Dim strDatabaseWithPicture As String = NewPictureDatabase(NewFolder(),
-            "INSERT INTO Picture (FileName, VehicleCode, RWCCode, MechanicVehicleCreationNumber, FileTimeStamp) VALUES ('" & strGone & "', 'ABC123', 'RW1', 0, '2026-01-02 10:00:00')")
+            "INSERT INTO Picture (FileName, VehicleCode, RWCCode, MechanicVehicleCreationNumber, FileTimeStamp) VALUES ('" & strGone & "', 'ABC123', 'RW1', 0, '2026-01-02 10:00:00')",
+            "INSERT INTO Picture (FileName, VehicleCode, RWCCode, MechanicVehicleCreationNumber, FileTimeStamp) VALUES ('" & strUntagged & "', 'ABC123', 'RW1', 0, '2026-01-02 10:00:00')")
         Dim frmCheck As New frmIntegrityCheck
         Answering(Sub() frmCheck.PerformRWCIntegrityCheck("RW1", "Data Source=" & strDatabaseWithPicture),
             Sub(f)
                 Dim rowPicture = frmCheck.gridIntegrityCheck.Rows(0)
                 Assert.Equal(strGone, rowPicture.Cells(1).Value)
                 Assert.Equal({"X", "X", "X"}, {CStr(rowPicture.Cells(3).Value), CStr(rowPicture.Cells(4).Value), CStr(rowPicture.Cells(5).Value)})
+                rowPicture = frmCheck.gridIntegrityCheck.Rows(1)
+                Assert.Equal({"", "X"}, {CStr(rowPicture.Cells(3).Value), CStr(rowPicture.Cells(5).Value)})
                 f.DialogResult = DialogResult.OK
             End Sub)
         Assert.Equal("RWC Integrity Check for RW1", frmCheck.Text)
