@@ -126,6 +126,8 @@ Partial Friend Class frmMechRW
 
                 End While
             End If
+            ' The vehicles are read through the same connection below.
+            dbAccessReader.Close()
 
             With frmPromptCustomer
                 .SetForDropdown(lstOwnerList)
