@@ -85,9 +85,10 @@ Partial Friend Class frmMechRW
         Dim coConnection As New OleDbConnection
         coConnection.ConnectionString = strConnectionString
         Try
-            ' The connection is opened only to prove the database is reachable. Callers receive
-            ' the connection string, not this connection.
+            ' The connection is opened only to prove the database is reachable, and closed again.
+            ' Callers receive the connection string, not this connection.
             coConnection.Open()
+            coConnection.Close()
 
         Catch ex As Exception
             ' OK opens the configuration dialog so the database path can be changed. Cancel ends

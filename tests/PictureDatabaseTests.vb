@@ -23,6 +23,7 @@ Public Class PictureDatabaseTests
         Assert.Equal("FALCON", frmMain.txtModel.Text)
         Assert.Equal("SMITH", frmMain.txtCustomer.Text)
         Assert.Equal({"(All)", "RW1"}, frmMain.cboRoadWCNo.Items.Cast(Of String).ToArray)
+        Assert.Equal(0, OpenHandles(strDatabase))
     End Sub
 
     <Fact>

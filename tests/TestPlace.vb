@@ -32,6 +32,20 @@ Friend Module TestPlace
         Return RunSqlite(strDatabase, strSql & ";")
     End Function
 
+    ''' <summary>
+    ''' How many files this process holds open whose path begins with strFile (a database and its
+    ''' journal files).
+    ''' </summary>
+    Public Function OpenHandles(ByVal strFile As String) As Integer
+        Dim psi As New ProcessStartInfo("find", "/proc/" & Process.GetCurrentProcess.Id & "/fd -lname """ & strFile & "*""") With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        Using objFind As Process = Process.Start(psi)
+            Dim strOut As String = objFind.StandardOutput.ReadToEnd.Trim
+            objFind.WaitForExit()
+            Return If(strOut = String.Empty, 0, strOut.Split(CChar(vbLf)).Length)
+        End Using
+    End Function
+
     Private Function RunSqlite(ByVal strDatabase As String, ByVal strInput As String) As String
         Dim psi As New ProcessStartInfo("sqlite3", """" & strDatabase & """") With {
             .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
