@@ -16,8 +16,8 @@ Public Class frmRWC
     End Sub
 
     ''' <summary>
-    ''' Returns the string only after a trial open succeeds. An empty string means failure, and
-    ''' callers must stop on it.
+    ''' Returns the string only after a trial open (closed again) succeeds. An empty string means
+    ''' failure, and callers must stop on it.
     ''' </summary>
     Private Function GetAccessConnectionString()
         Dim strConnect As String
@@ -28,6 +28,7 @@ Public Class frmRWC
         conExcel.ConnectionString = strConnect
         Try
             conExcel.Open()
+            conExcel.Close()
         Catch exError As Exception
             MessageBox.Show("Critical database error encountered. The database could not be opened. If the RWPM database was stored on the network then you may have lost network access to it. Application must exit." & Environment.NewLine & Environment.NewLine & "Error is : " & exError.Message, "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Application.Exit()

@@ -121,6 +121,7 @@ Public Class PictureDatabaseTests
             End Sub)
         Assert.Equal({"Edit RWC", "Invalid date", "Edit RWC"}, lstSeen)
         Assert.Equal("1|0|2026-03-10 00:00:00|2026-03-12 00:00:00", QueryValue(strDatabase, "SELECT Passed, Cancelled, FirstVisitDate, SecondVisitDate FROM RWC WHERE RWCNo = 'RW1'"))
+        Assert.Equal(0, OpenHandles(strDatabase))
 
         Answering(AddressOf frmMain.btnEditRWC.PerformClick,
             Sub(f)
