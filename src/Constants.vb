@@ -51,8 +51,8 @@ Friend Module Constants
     Public Const UNASSIGNED As String = "{Unassigned}"
     Public Const ACCESS_ACCESS As String = "<ACCESS_DATABASE_PASSWORD>"
 
-    Public cInexactDates = "N/A|ASAP|Recommend|Required|Urgent|Unpaid|Paid|DATE 8|DATE 9|DATE 10|DATE 11|DATE 12" & _
-                           "DATE 13|DATE 14|DATE 15||DATE 16|DATE 17|DATE 18|DATE 19|DATE 20"
+    Public cInexactDates = "N/A|ASAP|Recommend|Required|Urgent|Unpaid|Paid|DATE 8|DATE 9|DATE 10|DATE 11|DATE 12|" & _
+                           "DATE 13|DATE 14|DATE 15|DATE 16|DATE 17|DATE 18|DATE 19|DATE 20"
 
     Public Function GetInexactDate(ByVal index) As String
         Dim arr(19) As String
