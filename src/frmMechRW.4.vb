@@ -425,6 +425,9 @@ Partial Class frmMechRW
             ' handles it, and nothing further happens here.
             If objReader.Item("VehicleCode") <> strCurrentVehicle Then
                 RWCExistsReAssign(Me.cboRoadWCNo.Text, objReader.Item("VehicleCode"))
+                objReader.Close()
+                CN.Close()
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End If
         End If
