@@ -261,7 +261,7 @@ Public Class MechanicBTR
         Dim datestr As String = DateTime.Now.ToString
         ' The log file is opened in append mode and closed after each line, so every entry
         ' reaches disk before the next file operation.
-        sw = New IO.StreamWriter(LogFileName, True)
+        sw = New IO.StreamWriter(path, True)
         sw.WriteLine(datestr + " : " + Value)
         sw.Close()
     End Sub
