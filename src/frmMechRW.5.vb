@@ -103,7 +103,11 @@ Partial Friend Class frmMechRW
                 Exit Sub
             Else
                 ' Default button is Yes, so pressing Enter adds the RWC.
-                If MessageBox.Show("Do you want to add RWC '" & strCurrentRWC & "' to vehicle '" & strRegoToAlter & "'?", "Add RWC", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No Then Exit Sub
+                If MessageBox.Show("Do you want to add RWC '" & strCurrentRWC & "' to vehicle '" & strRegoToAlter & "'?", "Add RWC", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.No Then
+                    oReader.Close()
+                    oConnection.Close()
+                    Exit Sub
+                End If
             End If
         End If
 
