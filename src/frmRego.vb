@@ -208,11 +208,12 @@ Public Class frmRego
 		Dim cnTemp As New OleDbConnection
 		cnTemp.ConnectionString = strConnect
 
-		' The connection is opened only to test the settings. On failure the application is told
-		' to exit, but the calling code still runs, so an empty string is returned to signal no
-		' connection.
+		' The connection is opened, and closed again, only to test the settings. On failure the
+		' application is told to exit, but the calling code still runs, so an empty string is
+		' returned to signal no connection.
 		Try
 			cnTemp.Open()
+			cnTemp.Close()
 		Catch oEx As System.Exception
 			MessageBox.Show("Critical database error encountered. The database could not be opened. If the RWPM database was stored on the network then you may have lost network access to it. Application must exit." + Environment.NewLine + Environment.NewLine + "Error is : " + oEx.Message, "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 			Application.Exit()
