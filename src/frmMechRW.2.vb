@@ -77,6 +77,7 @@ Partial Friend Class frmMechRW
         If cfgConfiguration.DatabasePath = String.Empty Then
             MessageBox.Show("Critical configuration error encountered. Please contact ElmeDex support.", "Configuration Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Application.Exit()
+            Return String.Empty
         End If
 
         ' Data Source is the configured DatabasePath used exactly as stored. Open only succeeds if
