@@ -175,8 +175,13 @@ Partial Class frmMechRW
                             intImageRWEntry = GetOverNetRecordIDFromFile(pic.Tag)
                             If intImageRWEntry < 0 Then
                                 MessageBox.Show("Error locating picture entry in datatbase. Photo was not moved.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                                ' Exit Sub ends the whole transfer. Selected pictures not yet
-                                ' reached stay where they are, and RedrawImages is not called.
+                                ' The picture and its label go back beside the file. Exit Sub ends
+                                ' the whole transfer. Selected pictures not yet reached stay where
+                                ' they are, and RedrawImages is not called.
+                                pnlTo.Controls.Remove(pic)
+                                pnlFrom.Controls.Add(pic)
+                                pnlTo.Controls.Remove(lbl)
+                                pnlFrom.Controls.Add(lbl)
                                 Exit Sub
                             Else
 
