@@ -561,8 +561,9 @@ Partial Friend Class frmMechRW
                 ' Pending events from the vehicle selection are processed before the certificate
                 ' list is searched.
                 Application.DoEvents()
-                ' If the RWC is not in the list, IndexOf returns -1 and the selection is cleared.
-                cboRoadWCNo.SelectedIndex = cboRoadWCNo.Items.IndexOf(strRWC)
+                ' The list holds each RWC as it was entered, so it is matched without regard to
+                ' case. If the RWC is not in the list, -1 clears the selection.
+                cboRoadWCNo.SelectedIndex = cboRoadWCNo.FindStringExact(strRWC)
                 tabMechRW.SelectedTab = tpgRoadWorthy
             End If
         Else
