@@ -277,6 +277,10 @@ Public Class frmRego
 
 		Dim cnTemp As New OleDbConnection
 		cnTemp.ConnectionString = GetConnectString()
+		If cnTemp.ConnectionString = String.Empty Then
+			'No connection, the error has already been displayed
+			Exit Sub
+		End If
 
 		Dim CmdTemp As OleDbCommand
 		' In Mechanic mode VEHICLE holds only an owner code, so the customer name is read from
