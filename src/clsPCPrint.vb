@@ -98,7 +98,9 @@ Public Class clsPCPrint
             psi.WindowStyle = ProcessWindowStyle.Hidden
             psi.FileName = strFileName
             psi.UseShellExecute = True
-            System.Diagnostics.Process.Start(psi)
+            Dim prcPrint As System.Diagnostics.Process = System.Diagnostics.Process.Start(psi)
+            ' The shell gives no process when a viewer already running takes the file.
+            If prcPrint IsNot Nothing Then prcPrint.Dispose()
         Else
             MessageBox.Show("File '" & strFileName & "' does not exist. Unable to print.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End If
