@@ -235,7 +235,9 @@ Partial Friend Class frmMechRW
             If CBool(cfgConfiguration.ThumbnailsOnly) Then
                 Dim TextBmp As Bitmap = New Bitmap(inPictureBox.Width, inPictureBox.Height)
                 Dim tg As Graphics = Graphics.FromImage(TextBmp)
-                tg.DrawString("No Thumbnail Available", New System.Drawing.Font("Microsoft Sans Serif", CSng(6 * cfgConfiguration.ImageSize / 100), FontStyle.Regular, GraphicsUnit.Point), Drawing.Brushes.Black, 10, cfgConfiguration.ImageSize / 2)
+                Using fntMessage As New System.Drawing.Font("Microsoft Sans Serif", CSng(6 * cfgConfiguration.ImageSize / 100), FontStyle.Regular, GraphicsUnit.Point)
+                    tg.DrawString("No Thumbnail Available", fntMessage, Drawing.Brushes.Black, 10, cfgConfiguration.ImageSize / 2)
+                End Using
                 inPictureBox.BackgroundImage = TextBmp
                 tg.Dispose()
             Else
