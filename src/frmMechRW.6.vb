@@ -426,6 +426,7 @@ Partial Friend Class frmMechRW
                 dbMechanicBTR = New MechanicBTR(cfgConfiguration.MechanicCompanyDirectory)
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
+                lblLoading.Visible = False
                 MsgBox("Can't open the Road Worthy database.  Exception reports '" & ex.Message & "'", MsgBoxStyle.Critical, "Config Error")
                 ' On failure the Image Pool tab is selected and cboCode is left empty after the
                 ' Clear above.
