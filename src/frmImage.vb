@@ -52,7 +52,10 @@ Public Class frmImage
 
     'close the image form on click
     Private Sub picImage_Click(sender As Object, e As EventArgs) Handles picImage.Click
+        ' The resized bitmap made in Load is released with the form.
+        Dim imgShown As Image = Me.picImage.Image
         Me.picImage.Image = Nothing
+        imgShown.Dispose()
         ' The form has no border, so clicking the picture is how it closes. Close ends the dialog
         ' and re-enables its owner under Mono too; Dispose alone does not.
         Me.Close()
