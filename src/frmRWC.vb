@@ -163,8 +163,11 @@ Public Class frmRWC
 
         accCommand = New OleDbCommand(strSQL, accConnection)
         accCommand.Parameters.AddWithValue("@CancelReason", txtCancelledReason.Text)
-        accCommand.ExecuteNonQuery()
-        accConnection.Close()
+        Try
+            accCommand.ExecuteNonQuery()
+        Finally
+            accConnection.Close()
+        End Try
 
         DialogResult = DialogResult.OK
         Close()
