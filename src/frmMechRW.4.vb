@@ -237,6 +237,7 @@ Partial Class frmMechRW
         CN = New OleDb.OleDbConnection
         CN.ConnectionString = GetAccessConnectionString()
         If CN.ConnectionString = String.Empty Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
@@ -403,6 +404,7 @@ Partial Class frmMechRW
         CN = New OleDb.OleDbConnection
         CN.ConnectionString = GetAccessConnectionString()
         If CN.ConnectionString = String.Empty Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
