@@ -224,9 +224,12 @@ Partial Friend Class frmMechRW
 
     End Sub
     Public Sub LoadPictureBoxWithTagThumbnail(ByRef inPictureBox As PictureBox, ByVal strNewFileName As String)
+        Dim imgPrevious As Image = inPictureBox.Image
         ' GetThumbnail returns Nothing when the file cannot be opened as an image or has no
         ' embedded thumbnail.
         inPictureBox.Image = GetThumbnail(strNewFileName)
+        ' A reload (a resize or a transfer) releases the thumbnail it replaces.
+        If imgPrevious IsNot Nothing Then imgPrevious.Dispose()
         inPictureBox.SizeMode = PictureBoxSizeMode.Zoom
         ' Picture Box does not have a thumbnail, due to the Image size. Create a picture box with message
         If inPictureBox.Image Is Nothing Then
@@ -238,6 +241,7 @@ Partial Friend Class frmMechRW
                 Using fntMessage As New System.Drawing.Font("Microsoft Sans Serif", CSng(6 * cfgConfiguration.ImageSize / 100), FontStyle.Regular, GraphicsUnit.Point)
                     tg.DrawString("No Thumbnail Available", fntMessage, Drawing.Brushes.Black, 10, cfgConfiguration.ImageSize / 2)
                 End Using
+                If inPictureBox.BackgroundImage IsNot Nothing Then inPictureBox.BackgroundImage.Dispose()
                 inPictureBox.BackgroundImage = TextBmp
                 tg.Dispose()
             Else
