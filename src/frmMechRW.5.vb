@@ -315,7 +315,9 @@ Partial Friend Class frmMechRW
         rectNewPhoto = New Rectangle(0, 0, bmpNewPhoto.Width, bmpNewPhoto.Height)
         ' Black fill gives the banner bands their background. Only the area covered by the
         ' original image is painted over.
-        grpNewPhoto.FillRegion(Brushes.Black, New Region(rectNewPhoto))
+        Dim rgnNewPhoto As New Region(rectNewPhoto)
+        grpNewPhoto.FillRegion(Brushes.Black, rgnNewPhoto)
+        rgnNewPhoto.Dispose()
 
         If cfgConfiguration.DisplayTopBanner Then
             ' With a top banner the original is shifted down by one band, so the bottom-band text
@@ -386,6 +388,7 @@ Partial Friend Class frmMechRW
         GC.Collect()
         ' Always re-encodes as JPEG over the input path, whatever the original format was.
         bmpNewPhoto.Save(inFile, System.Drawing.Imaging.ImageFormat.Jpeg)
+        cfontDraw.Dispose()
         grpNewPhoto.Dispose()
         bmpNewPhoto.Dispose()
         GC.Collect()
