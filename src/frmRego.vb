@@ -49,11 +49,13 @@ Public Class frmRego
 			strModel = txtModel.Text
 			If EditMode Then
 				UpdateRecord()
+				Me.DialogResult = System.Windows.Forms.DialogResult.OK
+			ElseIf InsertRecord() Then
+				Me.DialogResult = System.Windows.Forms.DialogResult.OK
 			Else
-				InsertRecord()
+				' Declined, refused in Mechanic mode or not written: there is no new vehicle.
+				Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
 			End If
-			' Reached whether or not a row was written, including when the user declines the add.
-			Me.DialogResult = System.Windows.Forms.DialogResult.OK
 			Me.Close()
 		End If
 
@@ -227,8 +229,9 @@ Public Class frmRego
 	''' <summary>
 	''' Insert a new record to the database
 	''' </summary>
+	''' <returns>True when the vehicle was added</returns>
 	''' <remarks></remarks>
-	Public Sub InsertRecord()
+	Public Function InsertRecord() As Boolean
 		Dim cnTemp As New OleDbConnection
 		Dim CmdTemp As OleDbCommand
 
@@ -260,14 +263,15 @@ Public Class frmRego
 					End Try
 					If intRetVal > 1 Then
 						MessageBox.Show("Error inserting record into database. Error code = " + intRetVal.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-						Exit Sub
+						Exit Function
 					End If
+					InsertRecord = intRetVal = 1
 				End If
 			End If
 			cnTemp.Close()
 		End If
 
-	End Sub
+	End Function
 
 	''' <summary>
 	''' Finds a record based on the rego number

@@ -77,7 +77,7 @@ Public Class PictureDatabaseTests
         frmMain.cboCode.Text = "XYZ789"
         Dim lstSeen = Answering(AddressOf frmMain.btnNewRego.PerformClick,
             enterVehicle("VW", "GOLF", "GREEN"), Press(DialogResult.Yes), Press(DialogResult.OK))
-        Assert.Equal({"Update Registration Details", "Add Vehicle", "Error"}, lstSeen.Take(3))
+        Assert.Equal({"Update Registration Details", "Add Vehicle", "Error"}, lstSeen)
         Assert.Equal("MAZDA", QueryValue(strDatabase, "SELECT ShortSpec00Text FROM VEHICLE WHERE Code = 'XYZ789'"))
     End Sub
 
