@@ -147,8 +147,9 @@ Public Class frmRego
 			Return strMake
 		End Get
 		Set(ByVal value As String)
-			' Unlike Registration and Customer, this leaves the text box unchanged.
+			' Like Registration and Customer, this shows the value in its text box.
 			strMake = value
+			txtMake.Text = value
 		End Set
 	End Property
 
@@ -163,8 +164,9 @@ Public Class frmRego
 			Return strModel
 		End Get
 		Set(ByVal value As String)
-			' Like Make, this leaves txtModel unchanged.
+			' Like Make, this shows the value in txtModel.
 			strModel = value
+			txtModel.Text = value
 		End Set
 	End Property
 
