@@ -136,12 +136,10 @@ Partial Friend Class frmMechRW
                     strSearchName = .GetText.Trim.ToUpper
                     If strSearchName = String.Empty Then
                         MessageBox.Show("Invalid Selection.", "Dialog Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                        dbAccessReader.Close()
                         dbAccessConnection.Close()
                         Exit Sub
                     End If
                 Else
-                    dbAccessReader.Close()
                     dbAccessConnection.Close()
                     Exit Sub
                 End If
