@@ -67,8 +67,9 @@ Public Class clsPCPrint
         Dim rect As New System.Drawing.RectangleF(pageX, pageY, Width, Height)
         Dim stringFormat As New System.Drawing.StringFormat(StringFormatFlags.LineLimit)
         ' Each page starts where the one before stopped.
-        e.Graphics.MeasureString(_text.Substring(intCharsPrinted), PrinterFont, New System.Drawing.SizeF(Width, Height), stringFormat, intCharsFitted, intLinesFitted)
-        e.Graphics.DrawString(_text.Substring(intCharsPrinted), PrinterFont, System.Drawing.Brushes.Black, rect, stringFormat)
+        Dim strPageText As String = _text.Substring(intCharsPrinted)
+        e.Graphics.MeasureString(strPageText, PrinterFont, New System.Drawing.SizeF(Width, Height), stringFormat, intCharsFitted, intLinesFitted)
+        e.Graphics.DrawString(strPageText, PrinterFont, System.Drawing.Brushes.Black, rect, stringFormat)
         intCharsPrinted += intCharsFitted
         If intCharsPrinted < _text.Length Then
             e.HasMorePages = True
