@@ -37,23 +37,25 @@ Friend Module TestPlace
     ''' journal files).
     ''' </summary>
     Public Function OpenHandles(ByVal strFile As String) As Integer
-        Dim psi As New ProcessStartInfo("find", "/proc/" & Process.GetCurrentProcess.Id & "/fd -lname """ & strFile & "*""") With {
-            .UseShellExecute = False, .RedirectStandardOutput = True}
-        Using objFind As Process = Process.Start(psi)
-            Dim strOut As String = objFind.StandardOutput.ReadToEnd.Trim
-            objFind.WaitForExit()
-            Return If(strOut = String.Empty, 0, strOut.Split(CChar(vbLf)).Length)
-        End Using
+        Dim strOut As String = RunProgram("find", "/proc/" & Process.GetCurrentProcess.Id & "/fd -lname """ & strFile & "*""", String.Empty)
+        Return If(strOut = String.Empty, 0, strOut.Split(CChar(vbLf)).Length)
     End Function
 
     Private Function RunSqlite(ByVal strDatabase As String, ByVal strInput As String) As String
-        Dim psi As New ProcessStartInfo("sqlite3", """" & strDatabase & """") With {
+        Return RunProgram("sqlite3", """" & strDatabase & """", strInput)
+    End Function
+
+    ''' <summary>
+    ''' What the program prints, trimmed, for this input.
+    ''' </summary>
+    Private Function RunProgram(ByVal strProgram As String, ByVal strArguments As String, ByVal strInput As String) As String
+        Dim psi As New ProcessStartInfo(strProgram, strArguments) With {
             .UseShellExecute = False, .RedirectStandardInput = True, .RedirectStandardOutput = True}
-        Using objSqlite As Process = Process.Start(psi)
-            objSqlite.StandardInput.Write(strInput)
-            objSqlite.StandardInput.Close()
-            Dim strOut As String = objSqlite.StandardOutput.ReadToEnd.Trim
-            objSqlite.WaitForExit()
+        Using objProgram As Process = Process.Start(psi)
+            objProgram.StandardInput.Write(strInput)
+            objProgram.StandardInput.Close()
+            Dim strOut As String = objProgram.StandardOutput.ReadToEnd.Trim
+            objProgram.WaitForExit()
             Return strOut
         End Using
     End Function
