@@ -1,8 +1,5 @@
 Imports System.Data.OleDb
 Imports System.Runtime.InteropServices
-Imports MechRW.GlobalUtilities
-Imports MechRW.PortableDeviceAPI
-Imports MechRW.PortableDeviceTypesLib
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Friend Class frmMechRW
