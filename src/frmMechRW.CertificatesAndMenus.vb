@@ -173,7 +173,7 @@ Partial Friend Class frmMechRW
             ' old vehicle's Code, while the RWC row gets the new vehicle's CreatedNumber.
             strOldCreateNumber = objVehicleOld.Code
             'Get new create Number for selected rego
-            objVehicleOld = FindVehcileInMechanicList(strNewRego)
+            objVehicleOld = FindVehicleInMechanicList(strNewRego)
             strNewCreateNumber = objVehicleOld.CreatedNumber
         End If
 
@@ -327,10 +327,10 @@ Partial Friend Class frmMechRW
             grpNewPhoto.DrawImage(bmpOldPhoto, New Point(0, 0))
         End If
 
-        Dim intFontHight As Integer
+        Dim intFontHeight As Integer
         ' Font is 80% of the band, so a 30 px band gives 24 px text.
-        intFontHight = sngBorderHeight * 0.8
-        cfontDraw = New Font("Arial", intFontHight, FontStyle.Bold, GraphicsUnit.Pixel)
+        intFontHeight = sngBorderHeight * 0.8
+        cfontDraw = New Font("Arial", intFontHeight, FontStyle.Bold, GraphicsUnit.Pixel)
 
 
         'Left side - Key info

@@ -253,7 +253,7 @@ Partial Class frmMechRW
         If cfgConfiguration.UseMechanic Then
             Dim FirstItem As MechanicStructures.VehicleType_ShortSpec
             ' A code not in the list gives the type's default: no Code and created number 0.
-            FirstItem = FindVehcileInMechanicList(cboCode.Text)
+            FirstItem = FindVehicleInMechanicList(cboCode.Text)
             txtCustomer.Text = FirstItem.OwnerCode
             strCurrentMechanicCreatedNumber = CStr(FirstItem.CreatedNumber)
 
@@ -335,14 +335,14 @@ Partial Class frmMechRW
     Private Function FindMechanicVehicleDataByCreateNum(ByVal strCreateNum As String) As MechanicStructures.VehicleType_ShortSpec
         Me.Cursor = Cursors.WaitCursor
 
-        Dim objVehcileLookupResults As MechanicStructures.VehicleType_ShortSpec
+        Dim objVehicleLookupResults As MechanicStructures.VehicleType_ShortSpec
 
         'just need to lookup this vehicle by createdNumber
-        objVehcileLookupResults = FindVehcileInMechanicListByID(Integer.Parse(strCreateNum))
+        objVehicleLookupResults = FindVehicleInMechanicListByID(Integer.Parse(strCreateNum))
 
         Me.Cursor = Cursors.Default
 
-        Return objVehcileLookupResults
+        Return objVehicleLookupResults
     End Function
     ''' <summary>
     ''' Find Mechanic Vehicle by Code from around the list
@@ -350,7 +350,7 @@ Partial Class frmMechRW
     ''' <param name="strCode">Code to search for</param>
     ''' <returns>A structure that matches the code</returns>
     ''' <remarks></remarks>
-    Public Function FindVehcileInMechanicList(ByVal strCode As String) As MechanicStructures.VehicleType_ShortSpec
+    Public Function FindVehicleInMechanicList(ByVal strCode As String) As MechanicStructures.VehicleType_ShortSpec
         ' Returns the first exact, case-sensitive match on Code. If nothing matches, the function
         ' ends without a Return and gives the default value of the type.
         For Each itmVehicle As MechanicStructures.VehicleType_ShortSpec In lstVehicles
@@ -360,12 +360,12 @@ Partial Class frmMechRW
         Next
     End Function
     ''' <summary>
-    ''' Find Mechanic Vehicle by Created Vehcile ID from round the list
+    ''' Find Mechanic Vehicle by Created Vehicle ID from round the list
     ''' </summary>
-    ''' <param name="intCreateNum">ID to locta</param>
+    ''' <param name="intCreateNum">ID to locate</param>
     ''' <returns>An object that matches the ID</returns>
     ''' <remarks>This is ONLY for internal references</remarks>
-    Public Function FindVehcileInMechanicListByID(ByVal intCreateNum As Integer) As MechanicStructures.VehicleType_ShortSpec
+    Public Function FindVehicleInMechanicListByID(ByVal intCreateNum As Integer) As MechanicStructures.VehicleType_ShortSpec
         ' Returns the first entry with this CreatedNumber. If none matches, it gives the default
         ' value of the type.
         For Each itmVehicle As MechanicStructures.VehicleType_ShortSpec In lstVehicles
