@@ -172,7 +172,7 @@ Partial Friend Class frmMechRW
                 picImage.Tag = Path.Combine(strCriteria(intCurrentDirectory - 1), strFilename)
                 picImage.SizeMode = PictureBoxSizeMode.CenterImage
                 ' The label name is built from this name by swapping "pic" for "lbl", and
-                ' pnlResize finds each label that way. The "0000" format keeps names fixed width
+                ' ResizePanel finds each label that way. The "0000" format keeps names fixed width
                 ' up to 9999 images.
                 picImage.Name = Replace(pnlFind.Name, "pnl", "pic") + "RW" + Format(i, "0000")
 
@@ -329,7 +329,7 @@ Partial Friend Class frmMechRW
     ''' <summary>
     ''' Saves a typed location when focus leaves, not only one picked through the browse button.
     ''' </summary>
-    Private Sub txtCamera_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCamera.Leave
+    Private Sub txtCamera_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCamera.Leave
         My.Settings.strCamera = Me.txtCamera.Text
         My.Settings.Save()
     End Sub
@@ -349,7 +349,7 @@ Partial Friend Class frmMechRW
         ResumeDrawing(Target, True)
     End Sub
 
-    Private Sub pnlResize(ByVal pnlResize As Panel)
+    Private Sub ResizePanel(ByVal pnlResize As Panel)
 
         Dim intCol, intRow, intMaxColumns, i As Integer, ctlImage As Control, strLabel As String, ctlLabel As Control
 
@@ -391,7 +391,7 @@ Partial Friend Class frmMechRW
         End If
     End Sub
 
-    Private Sub btnToPool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveCameraToPool.Click
+    Private Sub btnMoveCameraToPool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMoveCameraToPool.Click
         ' Both tabs are marked dirty before the transfer, since images leave the camera and arrive
         ' in the pool.
         boolCameraTabDirty = True

@@ -466,7 +466,7 @@ Partial Class frmMechRW
     ''' Both panels are marked dirty first, so RedrawImages at the end of Transfer re-lays out
     ''' whichever of them is visible.
     ''' </summary>
-    Private Sub btnToRW_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCameraToRoadWorthy.Click
+    Private Sub btnCameraToRoadWorthy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCameraToRoadWorthy.Click
         boolCameraTabDirty = True
         boolImageTabDirty = True
         Transfer(pnlCameraImages, pnlRWImages)
@@ -477,7 +477,7 @@ Partial Class frmMechRW
         Transfer(pnlImagePool, pnlRWImages)
     End Sub
 
-    Private Sub btnRoadWToPool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRWToImagePool.Click
+    Private Sub btnRWToImagePool_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRWToImagePool.Click
         boolImageTabDirty = True
         boolPoolTabDirty = True
         Transfer(pnlRWImages, pnlImagePool)
@@ -488,9 +488,9 @@ Partial Class frmMechRW
     End Sub
 
     Public Function DisplayConfigurationDialog() As System.Windows.Forms.DialogResult
-        Dim winConfig_tmp As New frmConfiguration
+        Dim dlgConfiguration As New frmConfiguration
 
-        If winConfig_tmp.ShowDialog = Windows.Forms.DialogResult.OK Then
+        If dlgConfiguration.ShowDialog = Windows.Forms.DialogResult.OK Then
             ' A new Configuration instance replaces the old one. Rego editing and creation are
             ' hidden in mechanic mode.
             cfgConfiguration = New Configuration
@@ -500,11 +500,11 @@ Partial Class frmMechRW
 
             ' Only the visible panel is re-laid out straight away.
             If tabMechRW.SelectedTab Is tpgCamera Then
-                pnlResize(pnlCameraImages)
+                ResizePanel(pnlCameraImages)
             ElseIf tabMechRW.SelectedTab Is tpgImagePool Then
-                pnlResize(pnlImagePool)
+                ResizePanel(pnlImagePool)
             Else
-                pnlResize(pnlRWImages)
+                ResizePanel(pnlRWImages)
             End If
             Return Windows.Forms.DialogResult.OK
         Else
@@ -552,7 +552,7 @@ Partial Class frmMechRW
 
         If tabMechRW.SelectedTab Is tpgImagePool Then
             If boolPoolTabDirty Then
-                pnlResize(pnlImagePool)
+                ResizePanel(pnlImagePool)
 
             End If
             ' The flag is cleared even when no layout was needed, because the panel is now
@@ -560,12 +560,12 @@ Partial Class frmMechRW
             boolPoolTabDirty = False
         ElseIf tabMechRW.SelectedTab Is tpgCamera Then
             If boolCameraTabDirty Then
-                pnlResize(pnlCameraImages)
+                ResizePanel(pnlCameraImages)
             End If
             boolCameraTabDirty = False
         ElseIf tabMechRW.SelectedTab Is tpgRoadWorthy Then
             If boolImageTabDirty Then
-                pnlResize(pnlRWImages)
+                ResizePanel(pnlRWImages)
             End If
             boolImageTabDirty = False
         End If
