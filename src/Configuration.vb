@@ -8,8 +8,8 @@ Public Class Configuration
     Private strMechanicAppDirectory As String
     Private strImageDirectory As String
     Private clrSelectionColour As Color
-    Private strDisplayTopBanner As Boolean
-    Private boolTopBannerText As String
+    Private boolDisplayTopBanner As Boolean
+    Private strTopBannerText As String
     Private boolDisplayLeftBanner As Boolean
     Private boolDisplayRightBanner As Boolean
     Private intEnlargePct As Integer
@@ -100,19 +100,19 @@ Public Class Configuration
 
     Public Property DisplayTopBanner() As Object
         Get
-            Return strDisplayTopBanner
+            Return boolDisplayTopBanner
         End Get
         Set(ByVal value As Object)
-            strDisplayTopBanner = value
+            boolDisplayTopBanner = value
         End Set
     End Property
 
     Public Property TopBannerText() As Object
         Get
-            Return boolTopBannerText
+            Return strTopBannerText
         End Get
         Set(ByVal value As Object)
-            boolTopBannerText = value
+            strTopBannerText = value
         End Set
     End Property
 

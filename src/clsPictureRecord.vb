@@ -65,7 +65,7 @@ Public Class clsPictureRecord
         cnn.Open()
 
         Dim strCreationDate As String = Format(Now, "yyyy-MM-dd HH:mm:ss")
-        Dim strFileTimeStamp As String = strGetFileTimeStamp(inFileName)
+        Dim strFileTimeStamp As String = GetFileTimeStamp(inFileName)
 
         strSQL = "INSERT INTO Picture (FileName, VehicleCode, RWCCode, Created, Modified, MechanicVehicleCreationNumber, FileTimeStamp) VALUES (?, ?, ?" & _
                 ", '" & strCreationDate & "', '" & strCreationDate & "', " & inMechCreatedNum.ToString & ", '" & strFileTimeStamp & "')"
@@ -92,7 +92,7 @@ Public Class clsPictureRecord
         Return rtnPictureID
     End Function
 
-    Private Function strGetFileTimeStamp(ByVal strFile As String) As String
+    Private Function GetFileTimeStamp(ByVal strFile As String) As String
         Dim fi As System.IO.FileInfo
 
         fi = My.Computer.FileSystem.GetFileInfo(strFile)
@@ -108,7 +108,7 @@ Public Class clsPictureRecord
         cnn.ConnectionString = strConnectionString
         cnn.Open()
         Dim strCreationDate As String = Format(Now, "yyyy-MM-dd HH:mm:ss")
-        Dim strFileTimeStamp As String = strGetFileTimeStamp(inFileName)
+        Dim strFileTimeStamp As String = GetFileTimeStamp(inFileName)
         strSQL = "UPDATE Picture SET FileName = ?, Modified = '" & strCreationDate & "', FileTimeStamp = '" & strFileTimeStamp & "' WHERE PictureID = " & intPictureID.ToString
         cmd = New OleDbCommand(strSQL, cnn)
         AddTextParameter(cmd, inFileName)

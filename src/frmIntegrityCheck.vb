@@ -44,7 +44,7 @@ Public Class frmIntegrityCheck
         Dim bmImage As Bitmap
         Dim filSupposedImage As IO.FileInfo
         Dim proImageID As System.Drawing.Imaging.PropertyItem
-        Dim int1, int2 As Long
+        Dim lngStoredTime, lngFileTime As Long
         Dim picIDFromFile As Integer
 
 
@@ -57,9 +57,9 @@ Public Class frmIntegrityCheck
                 filSupposedImage = My.Computer.FileSystem.GetFileInfo(ic.FileName)
                 ' Ticks are 100 ns, so dividing by 1e9 compares in rounded 100-second steps; two
                 ' close times can still differ across a step boundary.
-                int1 = ic.FileTimeStamp.Ticks / 1000000000
-                int2 = filSupposedImage.LastWriteTime.Ticks / 1000000000
-                ic.DoesTimeStampMatch = int1 = int2
+                lngStoredTime = ic.FileTimeStamp.Ticks / 1000000000
+                lngFileTime = filSupposedImage.LastWriteTime.Ticks / 1000000000
+                ic.DoesTimeStampMatch = lngStoredTime = lngFileTime
 
                 bmImage = New Bitmap(ic.FileName)
                 Try

@@ -289,26 +289,26 @@ Partial Friend Class frmMechRW
         Dim intImageHeightOriginal As Integer
         Dim intImageWidthOriginal As Integer
         Dim objPropertyItem As System.Drawing.Imaging.PropertyItem
-        Dim dblArray() As Byte
-        Dim sngBorderHeight As Integer
-        Dim intTopBorder As Integer
+        Dim bytPictureID() As Byte
+        Dim intBorderHeight As Integer
+        Dim intAddedHeight As Integer
         Dim objSourcePropertyItem As System.Drawing.Imaging.PropertyItem
         Dim strTimestamp As String
         Dim objStringSize As SizeF
 
-        intTopBorder = 0
+        intAddedHeight = 0
         bmpOldPhoto = New Bitmap(inFile)
         intImageWidthOriginal = bmpOldPhoto.Width
         intImageHeightOriginal = bmpOldPhoto.Height
         ' Each banner band is 3% of the image height, rounded to an integer. For a 1000 px image
         ' the band is 30 px, and with a top banner and a bottom banner the new image is 1060 px
         ' tall.
-        sngBorderHeight = intImageHeightOriginal * 0.03
-        If cfgConfiguration.DisplayTopBanner Then intTopBorder = intTopBorder + sngBorderHeight
+        intBorderHeight = intImageHeightOriginal * 0.03
+        If cfgConfiguration.DisplayTopBanner Then intAddedHeight = intAddedHeight + intBorderHeight
         ' A bottom band is added when either the left or the right banner is on. It stays blank
         ' where a side has no text.
-        If cfgConfiguration.DisplayLeftBanner Or cfgConfiguration.DisplayRightBanner Then intTopBorder = intTopBorder + sngBorderHeight
-        bmpNewPhoto = New Bitmap(intImageWidthOriginal, intImageHeightOriginal + intTopBorder)
+        If cfgConfiguration.DisplayLeftBanner Or cfgConfiguration.DisplayRightBanner Then intAddedHeight = intAddedHeight + intBorderHeight
+        bmpNewPhoto = New Bitmap(intImageWidthOriginal, intImageHeightOriginal + intAddedHeight)
         bmpNewPhoto.SetResolution(bmpOldPhoto.HorizontalResolution, bmpOldPhoto.VerticalResolution)
         grpNewPhoto = Graphics.FromImage(bmpNewPhoto)
 
@@ -321,15 +321,15 @@ Partial Friend Class frmMechRW
 
         If cfgConfiguration.DisplayTopBanner Then
             ' With a top banner the original is shifted down by one band, so the bottom-band text
-            ' y positions add sngBorderHeight.
-            grpNewPhoto.DrawImage(bmpOldPhoto, New Point(0, sngBorderHeight))
+            ' y positions add intBorderHeight.
+            grpNewPhoto.DrawImage(bmpOldPhoto, New Point(0, intBorderHeight))
         Else
             grpNewPhoto.DrawImage(bmpOldPhoto, New Point(0, 0))
         End If
 
         Dim intFontHeight As Integer
         ' Font is 80% of the band, so a 30 px band gives 24 px text.
-        intFontHeight = sngBorderHeight * 0.8
+        intFontHeight = intBorderHeight * 0.8
         cfontDraw = New Font("Arial", intFontHeight, FontStyle.Bold, GraphicsUnit.Pixel)
 
 
@@ -337,7 +337,7 @@ Partial Friend Class frmMechRW
         If cfgConfiguration.DisplayLeftBanner Then
             If strBottomLeftText <> String.Empty Then
                 If cfgConfiguration.DisplayTopBanner Then
-                    grpNewPhoto.DrawString(strBottomLeftText, cfontDraw, Brushes.White, New Point(2, intImageHeightOriginal + sngBorderHeight + 2))
+                    grpNewPhoto.DrawString(strBottomLeftText, cfontDraw, Brushes.White, New Point(2, intImageHeightOriginal + intBorderHeight + 2))
                 Else
                     grpNewPhoto.DrawString(strBottomLeftText, cfontDraw, Brushes.White, New Point(2, intImageHeightOriginal + 2))
                 End If
@@ -352,7 +352,7 @@ Partial Friend Class frmMechRW
                 objStringSize = grpNewPhoto.MeasureString(strTimestamp, cfontDraw)
                 If cfgConfiguration.DisplayTopBanner Then
                     ' Right-justified, with x set to the image width minus the text width minus 2.
-                    grpNewPhoto.DrawString(strTimestamp, cfontDraw, Brushes.White, New Point(bmpNewPhoto.Width - objStringSize.Width - 2, intImageHeightOriginal + sngBorderHeight + 2))
+                    grpNewPhoto.DrawString(strTimestamp, cfontDraw, Brushes.White, New Point(bmpNewPhoto.Width - objStringSize.Width - 2, intImageHeightOriginal + intBorderHeight + 2))
                 Else
                     grpNewPhoto.DrawString(strTimestamp, cfontDraw, Brushes.White, New Point(bmpNewPhoto.Width - objStringSize.Width - 2, intImageHeightOriginal + 2))
                 End If
@@ -360,7 +360,7 @@ Partial Friend Class frmMechRW
         End If
 
         'Top Message
-        If cfgConfiguration.DisplayTopBanner Then grpNewPhoto.DrawString(cfgConfiguration.TopBannerText, cfontDraw, Brushes.White, New Point(2, sngBorderHeight * 0.1))
+        If cfgConfiguration.DisplayTopBanner Then grpNewPhoto.DrawString(cfgConfiguration.TopBannerText, cfontDraw, Brushes.White, New Point(2, intBorderHeight * 0.1))
 
         'Copy all Properties from source Image. LEAVE EXIF tags to the end
         For Each objSourcePropertyItem In bmpOldPhoto.PropertyItems
@@ -378,8 +378,8 @@ Partial Friend Class frmMechRW
         ' 258 is stored as 02 01 00 00.
         objPropertyItem.Type = 4
         objPropertyItem.Len = 4
-        dblArray = System.BitConverter.GetBytes(inPictureID)
-        objPropertyItem.Value = dblArray
+        bytPictureID = System.BitConverter.GetBytes(inPictureID)
+        objPropertyItem.Value = bytPictureID
         bmpNewPhoto.SetPropertyItem(objPropertyItem)
 
         ' Bitmap opened from a file keeps that file locked until disposed, so the source must be

@@ -297,10 +297,10 @@ Partial Friend Class frmMechRW
 
         ' A value under property ID 16112 is shown as the record ID. BitConverter reads its first
         ' four bytes, so a shorter value throws.
-        Dim bytesNetBookId As Byte() = GetImagePropertyItemValue(16112, myImage)
+        Dim bytesRecordID As Byte() = GetImagePropertyItemValue(16112, myImage)
 
-        If Not (bytesNetBookId Is Nothing) Then
-            infoMessage += Environment.NewLine + "Record ID = " + BitConverter.ToInt32(bytesNetBookId, 0).ToString
+        If Not (bytesRecordID Is Nothing) Then
+            infoMessage += Environment.NewLine + "Record ID = " + BitConverter.ToInt32(bytesRecordID, 0).ToString
         End If
 
         MessageBox.Show(infoMessage)
@@ -321,14 +321,14 @@ Partial Friend Class frmMechRW
     Public Function GetOverNetRecordIDFromFile(ByVal strFilename As String) As Integer
 
         Dim myImage As Bitmap = Bitmap.FromFile(strFilename)
-        Dim bytesNetBookId As Byte() = GetImagePropertyItemValue(16112, myImage)
+        Dim bytesRecordID As Byte() = GetImagePropertyItemValue(16112, myImage)
 
         myImage.Dispose()
 
-        If bytesNetBookId Is Nothing Then
+        If bytesRecordID Is Nothing Then
             Return -1
         Else
-            Return BitConverter.ToInt32(bytesNetBookId, 0)
+            Return BitConverter.ToInt32(bytesRecordID, 0)
         End If
 
     End Function
@@ -353,23 +353,23 @@ Partial Friend Class frmMechRW
 
     Public Sub PerformFirstTimeActions()
 
-        Dim bolStillLooking As Boolean = True
+        Dim boolStillLooking As Boolean = True
 
         fbdMechRW.Description = "Locate your Mechanic application folder and press OK. If you do not use Mechanic, Cancel without selecting a folder."
         fbdMechRW.ShowNewFolderButton = False
 
         ' Repeats until the user cancels or picks a folder containing NUMBERS.MCH. Cancelling
         ' leaves UseMechanic and MechanicAppDirectory as they were.
-        While bolStillLooking
+        While boolStillLooking
 
             If fbdMechRW.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
-                bolStillLooking = False
+                boolStillLooking = False
             Else
                 If IO.File.Exists(IO.Path.Combine(fbdMechRW.SelectedPath, "NUMBERS.MCH")) Then
                     cfgConfiguration.UseMechanic = True
                     cfgConfiguration.MechanicAppDirectory = fbdMechRW.SelectedPath
                     cfgConfiguration.Save()
-                    bolStillLooking = False
+                    boolStillLooking = False
                 Else
                     MessageBox.Show("The folder selected does not contain valid Mechanic files. Please try again.", "Invalid Mechanic Folder", _
                         MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -23,12 +23,12 @@ Public Class frmRWC
         Dim strConnect As String
 
         strConnect = "Provider=Microsoft.ACE.OLEDB.12.0; Data Source=" & cfgConfiguration.DatabasePath & ";Jet OLEDB:Database Password=YOUR_DB_PASSWORD;"
-        Dim conExcel As OleDbConnection = New OleDbConnection
+        Dim conAccess As OleDbConnection = New OleDbConnection
 
-        conExcel.ConnectionString = strConnect
+        conAccess.ConnectionString = strConnect
         Try
-            conExcel.Open()
-            conExcel.Close()
+            conAccess.Open()
+            conAccess.Close()
         Catch exError As Exception
             MessageBox.Show("Critical database error encountered. The database could not be opened. If the RWPM database was stored on the network then you may have lost network access to it. Application must exit." & Environment.NewLine & Environment.NewLine & "Error is : " & exError.Message, "Database Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Application.Exit()
@@ -95,8 +95,8 @@ Public Class frmRWC
         Dim accCommand As OleDbCommand
         Dim strNow As String
         Dim strSQL As String
-        Dim bolChecked As Boolean
-        Dim bolCancelled As Boolean
+        Dim boolPassed As Boolean
+        Dim boolCancelled As Boolean
 
         If (txtFirstVisit.Text = String.Empty) And (txtSecondVisit.Text <> String.Empty) Then
             MessageBox.Show("First Visit date must exist if Second Visit has a value. Please enter a valid date", _
@@ -149,15 +149,15 @@ Public Class frmRWC
         accConnection.Open()
 
         strNow = Format(Now, "yyyy-MM-dd HH:mm:ss")
-        bolChecked = chkPassed.Checked
-        bolCancelled = chkCancelled.Checked
+        boolPassed = chkPassed.Checked
+        boolCancelled = chkCancelled.Checked
 
         ' CancelReason is the only ? parameter, so it must stay the only one added.
         ' Boolean.ToString gives True or False.
         strSQL = "UPDATE RWC SET FirstVisitDate = '" & Format(datVisit1, "yyyy-MM-dd HH:mm:ss") & _
             "', SecondVisitDate = '" & Format(datVisit2, "yyyy-MM-dd HH:mm:ss") & _
-            "', Passed = " & bolChecked.ToString & _
-            ", Cancelled = " & bolCancelled.ToString & _
+            "', Passed = " & boolPassed.ToString & _
+            ", Cancelled = " & boolCancelled.ToString & _
             ", CancelReason = ?" & _
             ", Modified = '" & strNow & "' WHERE RWCID = " & intRWCID.ToString
 

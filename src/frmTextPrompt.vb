@@ -4,7 +4,7 @@ Public Class frmTextPrompt
     ''' True until SetForDropdown is called; decides whether GetText reads the text box or the
     ''' dropdown.
     ''' </summary>
-    Dim booltextOnly As Boolean = True
+    Dim boolTextOnly As Boolean = True
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
@@ -23,7 +23,7 @@ Public Class frmTextPrompt
     End Sub
 
     Public Function GetText() As String
-        If booltextOnly = True Then
+        If boolTextOnly = True Then
             Return txtText.Text
         Else
             Return cboTextPrompt.Text
@@ -36,7 +36,7 @@ Public Class frmTextPrompt
 
     Public Sub SetForDropdown(ByVal strList As List(Of String))
         txtText.Visible = False
-        booltextOnly = False
+        boolTextOnly = False
         cboTextPrompt.Visible = True
         ' Puts the dropdown in the hidden text box's place.
         cboTextPrompt.Top = txtText.Top
