@@ -82,7 +82,7 @@ Public Class MechanicBTR
     Private Sub OpenBTR_Customer()
         'This subroutine is used to open the customer datafile. We store the opened status
         'in a variable that can be polled by the calling program
-        OpCode = 0
+        OpCode = BTR_OP_CODES.OPEN
         KeyBufferLen = 128
         KeyBuffer = IO.Path.Combine(Location, "CUSTOMER.MEC")
         KeyNum = -64 '-64 = BtrVariableKeys
@@ -103,7 +103,7 @@ Public Class MechanicBTR
     Private Sub OpenBTR_Vehicle()
         'This subroutine is used to open the vehicle datafile. We store the opened status
         'in a variable that can be polled by the calling program
-        OpCode = 0
+        OpCode = BTR_OP_CODES.OPEN
         KeyBufferLen = 128
         KeyBuffer = IO.Path.Combine(Location, "VEHICLE.MEC")
         KeyNum = -64 '-64 = BtrVariableKeys
@@ -126,7 +126,7 @@ Public Class MechanicBTR
         'This subroutine closes the open data file by using the cursor stored in PosBlock
         'Never close if we aren't open !
         If (DataFileOpen = 1) Then
-            OpCode = 1
+            OpCode = BTR_OP_CODES.CLOSE
             Dim Status As Integer
             ' The local Status hides the property, so closing never overwrites
             ' currentBTRStatus. Callers and the Get functions therefore still see the status
@@ -146,7 +146,7 @@ Public Class MechanicBTR
         ' Each lookup opens and closes its own file, and all files share one PosBlock. Calls
         ' on one instance must therefore not overlap.
         OpenBTR_Customer()
-        OpCode = 5 'Read key-value
+        OpCode = BTR_OP_CODES.GETEQUAL 'Read key-value
         ' This pads the key to 12 characters, so "AB1" becomes "AB1" followed by 9 spaces,
         ' with a length of 12. A code longer than 12 is passed unchanged at its full length.
         KeyBuffer = CustCode.PadRight(12)
@@ -170,7 +170,7 @@ Public Class MechanicBTR
     End Function
     Public Function GetVehicleByCode(ByVal VCode As String) As MechanicStructures.VehicleType
         OpenBTR_Vehicle()
-        OpCode = 5 'Read key-value
+        OpCode = BTR_OP_CODES.GETEQUAL 'Read key-value
         ' The vehicle key is one space followed by the code padded to 12, so "XYZ" gives a key
         ' 13 characters long.
         KeyBuffer = " " + VCode.PadRight(12)
@@ -194,13 +194,13 @@ Public Class MechanicBTR
         KeyNum = 0
         Dim count As Integer = 0 'Index array
         Dim list As New List(Of MechanicStructures.VehicleType_Short)
-        OpCode = 12 'go to first record
+        OpCode = BTR_OP_CODES.GETFIRST 'go to first record
         Dim tmp As MechanicStructures.VehicleType_Short
         ' This gets the first record by key 0. Any non-zero status, including an empty file,
         ' ends the loop below and returns an empty list.
         currentBTRStatus = BTRCALL(CShort(OpCode), PosBlock, Vehicle, DataBufferLen, KeyBuffer, KeyBufferLen, KeyNum)
 
-        OpCode = 6 'step to next record
+        OpCode = BTR_OP_CODES.GETNEXT 'step to next record
         While (Status = 0)
             count = count + 1
 
@@ -227,11 +227,11 @@ Public Class MechanicBTR
         KeyNum = 0
         Dim count As Integer = 0 'Index array
         Dim list As New List(Of MechanicStructures.VehicleType_ShortSpec)
-        OpCode = 12 'go to first record
+        OpCode = BTR_OP_CODES.GETFIRST 'go to first record
         Dim tmp As MechanicStructures.VehicleType_ShortSpec
         currentBTRStatus = BTRCALL(CShort(OpCode), PosBlock, Vehicle, DataBufferLen, KeyBuffer, KeyBufferLen, KeyNum)
 
-        OpCode = 6 'step to next record
+        OpCode = BTR_OP_CODES.GETNEXT 'step to next record
         While (Status = 0)
             count = count + 1
 

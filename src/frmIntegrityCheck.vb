@@ -65,7 +65,7 @@ Public Class frmIntegrityCheck
                 Try
                     ' A file without property 16112 (an untagged or replaced photo) makes
                     ' GetPropertyItem throw, and fails the ID check.
-                    proImageID = bmImage.GetPropertyItem(16112)
+                    proImageID = bmImage.GetPropertyItem(OVERNET_PROPERTY_ID)
 
                     ' The first four bytes are read as an Int32 in the machine's byte order.
                     picIDFromFile = BitConverter.ToInt32(proImageID.Value, 0)

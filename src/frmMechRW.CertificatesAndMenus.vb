@@ -373,7 +373,7 @@ Partial Friend Class frmMechRW
         Else
             objPropertyItem = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(System.Drawing.Imaging.PropertyItem))
         End If
-        objPropertyItem.Id = &H3EF0
+        objPropertyItem.Id = OVERNET_PROPERTY_ID
         ' Type 4 is a 32-bit LONG, and Len 4 matches the four bytes from GetBytes; for example ID
         ' 258 is stored as 02 01 00 00.
         objPropertyItem.Type = 4

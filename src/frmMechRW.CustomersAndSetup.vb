@@ -297,7 +297,7 @@ Partial Friend Class frmMechRW
 
         ' A value under property ID 16112 is shown as the record ID. BitConverter reads its first
         ' four bytes, so a shorter value throws.
-        Dim bytesRecordID As Byte() = GetImagePropertyItemValue(16112, myImage)
+        Dim bytesRecordID As Byte() = GetImagePropertyItemValue(OVERNET_PROPERTY_ID, myImage)
 
         If Not (bytesRecordID Is Nothing) Then
             infoMessage += Environment.NewLine + "Record ID = " + BitConverter.ToInt32(bytesRecordID, 0).ToString
@@ -321,7 +321,7 @@ Partial Friend Class frmMechRW
     Public Function GetOverNetRecordIDFromFile(ByVal strFilename As String) As Integer
 
         Dim myImage As Bitmap = Bitmap.FromFile(strFilename)
-        Dim bytesRecordID As Byte() = GetImagePropertyItemValue(16112, myImage)
+        Dim bytesRecordID As Byte() = GetImagePropertyItemValue(OVERNET_PROPERTY_ID, myImage)
 
         myImage.Dispose()
 
@@ -568,7 +568,7 @@ Partial Friend Class frmMechRW
 
         'Fill the string buffer. The largest possible path is
         '260 characters.
-        strPath = New String(vbNullChar, 260)
+        strPath = New String(vbNullChar, MAX_PATH)
 
         'Get the path from the IDList.
         Call SHGetPathFromIDList(lngIDList, strPath)

@@ -288,7 +288,7 @@ Partial Friend Class frmMechRW
         ' See if image has a preset thumbnail
         HasProperty = False
         For Counter = 0 To CreatedImage.PropertyIdList.Length - 1
-            If CreatedImage.PropertyIdList(Counter) = 20507 Then
+            If CreatedImage.PropertyIdList(Counter) = THUMBNAIL_DATA Then
                 HasProperty = True
                 Exit For
             End If
@@ -300,7 +300,7 @@ Partial Friend Class frmMechRW
         ' If the file has a preset thumbnail, get it
         If HasProperty Then
             ' The property item must be read before CreatedImage is disposed.
-            Properties = CreatedImage.GetPropertyItem(20507)
+            Properties = CreatedImage.GetPropertyItem(THUMBNAIL_DATA)
             CreatedImage.Dispose()
 
             ' Create the image from it's byte array
