@@ -84,7 +84,7 @@ Public Class MechanicBTR
         'in a variable that can be polled by the calling program
         OpCode = BTR_OP_CODES.OPEN
         KeyBufferLen = 128
-        KeyBuffer = IO.Path.Combine(Location, "CUSTOMER.MEC")
+        KeyBuffer = IO.Path.Combine(Location, CUSTOMER_DF)
         KeyNum = -64 '-64 = BtrVariableKeys
 
         DataBufferLen = 16000
@@ -105,7 +105,7 @@ Public Class MechanicBTR
         'in a variable that can be polled by the calling program
         OpCode = BTR_OP_CODES.OPEN
         KeyBufferLen = 128
-        KeyBuffer = IO.Path.Combine(Location, "VEHICLE.MEC")
+        KeyBuffer = IO.Path.Combine(Location, VEHICLE_DF)
         KeyNum = -64 '-64 = BtrVariableKeys
 
         DataBufferLen = 16000

@@ -46,7 +46,7 @@ Public Class frmConfiguration
             ' Only the company directory is checked, by looking for VEHICLE.MEC. The application
             ' directory is saved without any check.
             If Not File.Exists _
-              (Path.Combine(txtMechanicCompanyDirectory.Text, "VEHICLE.MEC")) Then
+              (Path.Combine(txtMechanicCompanyDirectory.Text, VEHICLE_DF)) Then
 
                 MessageBox.Show("Cannot find the Mechanic database files", "Configuration Error", _
                             MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -34,7 +34,7 @@ Partial Friend Class frmMechRW
         End If
         strRegoToAlter = cboCode.Text.Trim
         strCurrentRWC = cboRoadWCNo.Text.Trim
-        If strCurrentRWC = "(All)" Then strCurrentRWC = String.Empty
+        If strCurrentRWC = RWC_ALL Then strCurrentRWC = String.Empty
         If strRegoToAlter = String.Empty Then
             MessageBox.Show("You must add RWC to a vehicle registration. Please locate or add the vehicle first.", "RWC Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub

@@ -365,7 +365,7 @@ Partial Friend Class frmMechRW
             If fbdMechRW.ShowDialog() = Windows.Forms.DialogResult.Cancel Then
                 boolStillLooking = False
             Else
-                If IO.File.Exists(IO.Path.Combine(fbdMechRW.SelectedPath, "NUMBERS.MCH")) Then
+                If IO.File.Exists(IO.Path.Combine(fbdMechRW.SelectedPath, NUMBERS_MCH)) Then
                     cfgConfiguration.UseMechanic = True
                     cfgConfiguration.MechanicAppDirectory = fbdMechRW.SelectedPath
                     cfgConfiguration.Save()
@@ -504,7 +504,7 @@ Partial Friend Class frmMechRW
         ' The help PDF must sit beside the executable; Process.Start opens it with the associated
         ' viewer and throws if the file is missing.
         Process.Start(IO.Path.Combine(IO.Path.GetDirectoryName(Application.ExecutablePath), _
-                                      "Road Worthy Photo Management System.pdf"))
+                                      PDF_HELP_FILE_NAME))
 
     End Sub
 
@@ -528,7 +528,7 @@ Partial Friend Class frmMechRW
 
         ' "(All)" is the list's catch-all entry, not a certificate number, so it is refused like
         ' an empty selection.
-        If cboRoadWCNo.Text = String.Empty Or cboRoadWCNo.Text = "(All)" Then
+        If cboRoadWCNo.Text = String.Empty Or cboRoadWCNo.Text = RWC_ALL Then
             MessageBox.Show("You must select an RWC to edit.", "Edit RWC", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Dim frmDetail As New frmRWC(cfgConfiguration, cboRoadWCNo.Text)
@@ -616,7 +616,7 @@ Partial Friend Class frmMechRW
 
     Private Sub btnIntegrityCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnIntegrityCheck.Click
 
-        If cboRoadWCNo.Text = String.Empty Or cboRoadWCNo.Text = "(All)" Then
+        If cboRoadWCNo.Text = String.Empty Or cboRoadWCNo.Text = RWC_ALL Then
             MessageBox.Show("You must select an RWC to perform an integrity check.", "Check RWC", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Else
             Dim frmCheck As New frmIntegrityCheck

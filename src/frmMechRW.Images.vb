@@ -118,7 +118,7 @@ Partial Friend Class frmMechRW
 
                 ' "(All)" scans the vehicle folder and its subfolders. A single number scans only
                 ' that folder, because boolDoFind stays False and subfolders are skipped.
-                If Me.cboRoadWCNo.Text = "(All)" Then
+                If Me.cboRoadWCNo.Text = RWC_ALL Then
                     If cfgConfiguration.ImageDirectory = String.Empty Then
                         MessageBox.Show("The Image Pool location has not been set up correctly. Go to Options to resolve this issue.", "Image Pool error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Exit Sub

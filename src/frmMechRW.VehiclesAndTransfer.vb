@@ -13,7 +13,7 @@ Partial Class frmMechRW
         ' "(All)" is the listing entry, not a certificate number.
         If pnlTo Is pnlRWImages Then
             'check whether we are moving pictures to RW without a certificate
-            If cboCode.Text = "" Or cboRoadWCNo.Text = "" Or cboRoadWCNo.Text = "(All)" Then
+            If cboCode.Text = "" Or cboRoadWCNo.Text = "" Or cboRoadWCNo.Text = RWC_ALL Then
                 MessageBox.Show("A certificate has not been selected to transfer these images to", "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Exit Sub
             End If
@@ -246,7 +246,7 @@ Partial Class frmMechRW
         ' The certificate list is rebuilt on each lookup, with "(All)" always at index 0.
         cboRoadWCNo.Items.Clear()
         cboRoadWCNo.Text = String.Empty
-        cboRoadWCNo.Items.Add("(All)")
+        cboRoadWCNo.Items.Add(RWC_ALL)
 
         Dim boolFoundVehicle As Boolean = False
 
@@ -441,7 +441,7 @@ Partial Class frmMechRW
 
         ' "(All)" goes straight to the image listing, whether or not a certificate row matched.
         ' Only a specific, unmatched number offers to create a certificate.
-        If objReader.HasRows Or cboRoadWCNo.Text = "(All)" Then
+        If objReader.HasRows Or cboRoadWCNo.Text = RWC_ALL Then
             'found the specific rwc - we are OK to proceed with finding the images
             FindImages(pnlRWImages)
         Else
