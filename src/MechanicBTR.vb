@@ -192,7 +192,6 @@ Public Class MechanicBTR
         KeyBuffer = Space(255)
         KeyBufferLen = KeyBuffer.Length
         KeyNum = 0
-        Dim count As Integer = 0 'Index array
         Dim list As New List(Of MechanicStructures.VehicleType_Short)
         OpCode = BTR_OP_CODES.GETFIRST 'go to first record
         Dim tmp As MechanicStructures.VehicleType_Short
@@ -202,7 +201,6 @@ Public Class MechanicBTR
 
         OpCode = BTR_OP_CODES.GETNEXT 'step to next record
         While (Status = 0)
-            count = count + 1
 
             tmp = New MechanicStructures.VehicleType_Short
             ' The code is copied without trimming, so any trailing padding from the record
@@ -225,7 +223,6 @@ Public Class MechanicBTR
         KeyBuffer = Space(255)
         KeyBufferLen = KeyBuffer.Length
         KeyNum = 0
-        Dim count As Integer = 0 'Index array
         Dim list As New List(Of MechanicStructures.VehicleType_ShortSpec)
         OpCode = BTR_OP_CODES.GETFIRST 'go to first record
         Dim tmp As MechanicStructures.VehicleType_ShortSpec
@@ -233,7 +230,6 @@ Public Class MechanicBTR
 
         OpCode = BTR_OP_CODES.GETNEXT 'step to next record
         While (Status = 0)
-            count = count + 1
 
             tmp = New MechanicStructures.VehicleType_ShortSpec
             ' Unlike GetVehicles, this trims the code and the owner code.

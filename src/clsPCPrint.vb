@@ -62,7 +62,6 @@ Public Class clsPCPrint
             Height = Width
             Width = delta
         End If
-        Dim lineCount As Integer = CInt(Height / PrinterFont.Height)
 
         Dim rect As New System.Drawing.RectangleF(pageX, pageY, Width, Height)
         Dim stringFormat As New System.Drawing.StringFormat(StringFormatFlags.LineLimit)

@@ -96,8 +96,7 @@ Public Class clsPictureRecord
         Dim fi As System.IO.FileInfo
 
         fi = My.Computer.FileSystem.GetFileInfo(strFile)
-        Dim rtnString As String = Format(fi.LastWriteTime, "yyyy-MM-dd HH:mm:ss")
-        Return rtnString
+        Return Format(fi.LastWriteTime, "yyyy-MM-dd HH:mm:ss")
     End Function
 
     Public Sub UpdateFileName(ByVal intPictureID As Integer, ByVal inFileName As String)

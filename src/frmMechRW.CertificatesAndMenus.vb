@@ -206,8 +206,7 @@ Partial Friend Class frmMechRW
         strSQL = "SELECT PictureID, FileName FROM PICTURE WHERE VehicleCode = ? AND RWCCode = ?"
         oCommand = New OleDb.OleDbCommand(strSQL, oConnection)
         oCommand.Parameters.AddWithValue("@VehicleCode", strOldCreateNumber)
-        oCommand.Parameters.AddWithValue("@RWCCode", strRWC.ToUpper)
-        oCommand.ExecuteNonQuery()
+        oCommand.Parameters.AddWithValue("@RWCCode", strRWC)
         oReader = oCommand.ExecuteReader
         ' With no picture rows the method exits here. boolImageTabDirty is not set and FindVehicle
         ' is not called.

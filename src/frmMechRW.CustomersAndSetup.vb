@@ -511,15 +511,13 @@ Partial Friend Class frmMechRW
     Private Sub DetailsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DetailsToolStripMenuItem.Click
 
         Dim frmDetail As frmPictureDetails
-        Dim objPictureBox As PictureBox
 
-        objPictureBox = currentPictureBox
         ' The details form opens only when ValidImageFile accepts the picture's Tag.
-        If Not ValidImageFile(objPictureBox.Tag) Then
+        If Not ValidImageFile(currentPictureBox.Tag) Then
             Exit Sub
         End If
 
-        frmDetail = New frmPictureDetails(cfgConfiguration, objPictureBox.Tag)
+        frmDetail = New frmPictureDetails(cfgConfiguration, currentPictureBox.Tag)
         frmDetail.ShowDialog()
 
     End Sub
@@ -553,9 +551,7 @@ Partial Friend Class frmMechRW
         Dim strPath As String = String.Empty
         Dim lngIDList As Integer
         Dim udtBI As BrowseInfo
-        Dim strTitle As String
 
-        strTitle = "Select a directory"
         udtBI.hWndOwner = HWND
 
         'Call the browse for folder API.

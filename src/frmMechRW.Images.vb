@@ -70,7 +70,6 @@ Partial Friend Class frmMechRW
         Dim strRWNumber As String
         Dim strCriteria(1) As String
         Dim strFilename As String
-        Dim callb As New System.Drawing.Image.GetThumbnailImageAbort(AddressOf ThumbnailCallback)
 
         Dim ctlControl As Control
         For intControl As Integer = pnlFind.Controls.Count - 1 To 0 Step -1 'Count down because if you delete an item all the following items slide up by one

@@ -121,11 +121,11 @@ Public Class frmRWC
 
         If (txtFirstVisit.Text <> String.Empty) And (txtSecondVisit.Text <> String.Empty) Then
             ' Equal dates are rejected too, so the second visit must be strictly later.
-            If CDate(datVisit1) >= CDate(datVisit2) Then
+            If datVisit1 >= datVisit2 Then
                 MessageBox.Show("First Visit date must precede Second Visit date.", "Invalid date", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 txtSecondVisit.Focus()
                 Exit Sub
-            ElseIf CDate(datVisit1.AddDays(7)) < CDate(datVisit2) Then
+            ElseIf datVisit1.AddDays(7) < datVisit2 Then
                 ' Cancel is the default button, so pressing Enter does not confirm the dates.
                 If MessageBox.Show("Second Visit date is more than one week after the First Visit. Confirm that the dates are correct.", _
                     "Date discrepancy", MessageBoxButtons.OKCancel, MessageBoxIcon.Warning, _

@@ -10,11 +10,11 @@ Public Class frmTableSelect
         For Each veh As VehicleRecord In inVehicles
             ' Rows.Add returns the new row's index; cells follow the designer column order: code,
             ' customer, make, model.
-            Dim x As Integer = gridSelection.Rows.Add()
-            gridSelection.Item(0, x).Value = veh.Code
-            gridSelection.Item(1, x).Value = veh.CustomerName
-            gridSelection.Item(2, x).Value = veh.ShortSpec00Text
-            gridSelection.Item(3, x).Value = veh.ShortSpec01Text
+            Dim intRow As Integer = gridSelection.Rows.Add()
+            gridSelection.Item(0, intRow).Value = veh.Code
+            gridSelection.Item(1, intRow).Value = veh.CustomerName
+            gridSelection.Item(2, intRow).Value = veh.ShortSpec00Text
+            gridSelection.Item(3, intRow).Value = veh.ShortSpec01Text
         Next
 
     End Sub
