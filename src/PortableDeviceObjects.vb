@@ -114,11 +114,6 @@ Public Class PortableDeviceFolder : Inherits PortableDeviceObject
 
         ' Initialise properties
         Me.Files = New List(Of PortableDeviceObject)
-
-
-        Me.Files = New List(Of PortableDeviceObject)
-
-
     End Sub
 
 #End Region
